@@ -225,8 +225,8 @@ Partial Module Header
         Do
             Application.DoEvents()
         Loop Until opening_flag
-        getcomproperty()
-        savecomset1()
+        Comchk.getcomproperty()
+        Comchk.savecomset1()
 
         ' Bit &H1 of MonStat keeps the main loop running (see the Loop While at the bottom);
         ' clearing it anywhere ends the program.
@@ -259,14 +259,14 @@ Partial Module Header
                 Case CState.DOCOMSET
                     Application.DoEvents()
                     StepEnd = False
-                    LoadComSet()
-                    Protocol_Update1()
+                    Comchk.LoadComSet()
+                    Comchk.Protocol_Update1()
                     ' ComStat &H4000 records whether the port handle check passed, and MonStat
                     ' &H80 whether the settings check passed. Later states test these bits instead
                     ' of repeating the checks.
-                    If ComHandleChk() = True Then
+                    If Comchk.ComHandleChk() = True Then
                         ComStat = ComStat Or &H4000
-                        If SetComChk() = True Then
+                        If Comchk.SetComChk() = True Then
                             MonStat = MonStat Or &H80
                         Else
                             MonStat = MonStat And (Not &H80)
@@ -314,8 +314,8 @@ Partial Module Header
                     ' error is shown and DOINIT loads the table defaults into DataRD.
                     If (ComStat And &H2000) Then
                         If (MonStat And &H80) Then
-                            Com2OCK()
-                            savecomset1()
+                            Comchk.Com2OCK()
+                            Comchk.savecomset1()
                             CommState = CState.DOPRS
                         Else
                             ' 36 is YesNo (4) plus Question (32); Or-ing Critical (16) gives 52,
@@ -336,12 +336,12 @@ Partial Module Header
                                         Application.DoEvents()
                                     Loop Until comsetend = True
                                     If gooutcheckcom_flg = False Then
-                                        LoadComSet()
-                                        Protocol_Update1()
-                                        If ComChk_manualset() = True Then
-                                            Com2OCK()
-                                            savecomset1()
-                                            Protocol_Update1()
+                                        Comchk.LoadComSet()
+                                        Comchk.Protocol_Update1()
+                                        If Comchk.ComChk_manualset() = True Then
+                                            Comchk.Com2OCK()
+                                            Comchk.savecomset1()
+                                            Comchk.Protocol_Update1()
                                             MainDisp.Enabled = True
                                             CommState = CState.DOPRS
                                         Else
@@ -371,10 +371,10 @@ Partial Module Header
                         CommState = CState.DOINIT
                     End If
                 Case CState.DONONC5
-                    If (ComChk_NonC5()) = True Then
-                        Com2OCK()
-                        savecomset1()
-                        Protocol_Update1()
+                    If (Comchk.ComChk_NonC5()) = True Then
+                        Comchk.Com2OCK()
+                        Comchk.savecomset1()
+                        Comchk.Protocol_Update1()
                         CommState = CState.DOPRS
                     Else
                         If (ComStat And &H2000) Then
@@ -395,10 +395,10 @@ Partial Module Header
                     ' whether that call set it. A set bit selects msgbox038 instead of the generic
                     ' messages.
                     MonStat = MonStat And Not (&H40S)
-                    If (ComChk_C5() = True) Then
-                        Com2OCK()
-                        savecomset1()
-                        Protocol_Update1()
+                    If (Comchk.ComChk_C5() = True) Then
+                        Comchk.Com2OCK()
+                        Comchk.savecomset1()
+                        Comchk.Protocol_Update1()
                         SubDisp_WaitDisp.Dispose()
                         MainDisp.Enabled = True
                         CommState = CState.DOPRS
@@ -421,14 +421,14 @@ Partial Module Header
                     End If
                 Case CState.DOPRS
                     '製品情報の読み込み
-                    ComInfo()
+                    Comchk.ComInfo()
                     For i = 0 To 2
                         ' This makes up to three attempts and stops at the first OK, so afterwards
                         ' GetOK holds the result of the last attempt.
                         OCK.Sdt.strRecv _
-                            = SendDT(OCK.Sdt.strAdr, OCK.Sdt.strSub,
+                            = Comchk.SendDT(OCK.Sdt.strAdr, OCK.Sdt.strSub,
                                                     OCK.Sdt.strCommand.Read, "0000", "", 3, OCK.Sdt.strDatanum, OCK.Sdt.strBytenum)
-                        OCK.GetOK = CType(ComErrMk(OCK.Sdt.strRecv), Ecst)
+                        OCK.GetOK = CType(Comchk.ComErrMk(OCK.Sdt.strRecv), Ecst)
                         If (OCK.GetOK = Ecst._OK) Then Exit For
                     Next
                     If (OCK.GetOK = Ecst._OK) Then
@@ -444,17 +444,17 @@ Partial Module Header
                             ' previous STATUS2.
                             OCK.Sdt.strKoumoku = Com_Kmk(131)
                             OCK.strRecv _
-                            = SendDT(OCK.Sdt.strAdr, OCK.Sdt.strSub,
+                            = Comchk.SendDT(OCK.Sdt.strAdr, OCK.Sdt.strSub,
                                                     OCK.Sdt.strCommand.Read, OCK.Sdt.strKoumoku, "", 4, OCK.Sdt.strDatanum, OCK.Sdt.strBytenum)
-                            OCK.GetOK = CType(ComErrMk(OCK.strRecv), Ecst)
+                            OCK.GetOK = CType(Comchk.ComErrMk(OCK.strRecv), Ecst)
                             If (OCK.GetOK = Ecst._OK) Then
                                 DataRD(130) = Val("&H" & BCSPort.GetNData(Nothing, 1))
                                 STATUS = DataRD(130)
                                 OCK.Sdt.strKoumoku = Com_Kmk(132)
                                 OCK.strRecv _
-                                = SendDT(OCK.Sdt.strAdr, OCK.Sdt.strSub,
+                                = Comchk.SendDT(OCK.Sdt.strAdr, OCK.Sdt.strSub,
                                                     OCK.Sdt.strCommand.Read, OCK.Sdt.strKoumoku, "", 4, OCK.Sdt.strDatanum, OCK.Sdt.strBytenum)
-                                OCK.GetOK = CType(ComErrMk(OCK.strRecv), Ecst)
+                                OCK.GetOK = CType(Comchk.ComErrMk(OCK.strRecv), Ecst)
                                 If (OCK.GetOK = Ecst._OK) Then
                                     DataRD(131) = Val("&H" & BCSPort.GetNData(Nothing, 1))
                                     STATUS2 = DataRD(131)
@@ -494,7 +494,7 @@ Partial Module Header
                                         shokichi_flg = False
                                         Exit Select
                                     Else
-                                        If OptionChk() = True Then
+                                        If Comchk.OptionChk() = True Then
                                             OckStat = OckStat And (Not &H200)
                                         Else
                                             ' On an option mismatch, the user may save the current
@@ -539,7 +539,7 @@ Partial Module Header
                                 shokichi_flg = False
                                 Exit Select
                             Else
-                                If OptionChk() = True Then
+                                If Comchk.OptionChk() = True Then
                                     OckStat = OckStat And (Not &H200)
                                 Else
                                     result = MsgBox(My.Resources.msgbox077, 36 Or MsgBoxStyle.Question, My.Resources.msg000)
@@ -657,7 +657,7 @@ Partial Module Header
                     End If
                 Case CState.DOPORT
                     '製品情報の読み込み(製品情報が異なる場合エラーとする)
-                    ComInfo()
+                    Comchk.ComInfo()
                     ' Clearing MonStat2 &H8 makes a later DOONLINE reload the settings with
                     ' LoadComSet and SetComChk1 instead of running SetComChk alone.
                     MonStat2 = (MonStat2 And (Not &H8))
@@ -677,12 +677,12 @@ Partial Module Header
 
                     SubDisp_Com1.Dispose()
                     If (ComStat And &H8) Then
-                        Protocol_Update1()
-                        savecomset1()
-                        LoadComSet()
-                        If ComHandleChk() = True Then
+                        Comchk.Protocol_Update1()
+                        Comchk.savecomset1()
+                        Comchk.LoadComSet()
+                        If Comchk.ComHandleChk() = True Then
                             ComStat = ComStat Or &H4000
-                            If SetComChk1() = True Then
+                            If Comchk.SetComChk1() = True Then
                                 MonStat = MonStat Or &H80
                             Else
                                 MonStat = MonStat And (Not &H80)
@@ -709,21 +709,21 @@ Partial Module Header
                     End If
 
                 Case CState.DOONLINE
-                    If ComHandleChk() = True Then
+                    If Comchk.ComHandleChk() = True Then
                         ComStat = ComStat Or &H4000
 
                         ' With MonStat2 &H8 still set, only SetComChk runs; otherwise the settings
                         ' are reloaded first.
                         If (MonStat2 And &H8) Then
-                            If SetComChk() = True Then
+                            If Comchk.SetComChk() = True Then
                                 MonStat = MonStat Or &H80
                             Else
                                 MonStat = MonStat And (Not &H80)
                             End If
                         Else
-                            Protocol_Update1()
-                            LoadComSet()
-                            If SetComChk1() = True Then
+                            Comchk.Protocol_Update1()
+                            Comchk.LoadComSet()
+                            If Comchk.SetComChk1() = True Then
                                 MonStat = MonStat Or &H80
                             Else
                                 MonStat = MonStat And (Not &H80)
@@ -752,9 +752,9 @@ Partial Module Header
                                 For i = 0 To 2
                                     OCK.Sdt.strKoumoku = Com_Kmk(131)
                                     OCK.Sdt.strRecv _
-                                        = SendDT(OCK.Sdt.strAdr, OCK.Sdt.strSub,
+                                        = Comchk.SendDT(OCK.Sdt.strAdr, OCK.Sdt.strSub,
                                                 OCK.Sdt.strCommand.Read, OCK.Sdt.strKoumoku, "", 3, OCK.Sdt.strDatanum, OCK.Sdt.strBytenum)
-                                    OCK.GetOK = CType(ComErrMk(OCK.Sdt.strRecv), Ecst)
+                                    OCK.GetOK = CType(Comchk.ComErrMk(OCK.Sdt.strRecv), Ecst)
                                     If (OCK.GetOK = Ecst._OK) Then Exit For
                                 Next
                                 If (OCK.GetOK = Ecst._OK) Then
@@ -770,7 +770,7 @@ Partial Module Header
                                         download_flag = False
                                         MainDisp.ToolStripStateMsg.Text = ""
                                         MainDisp.ToolStripStateMsg.BackColor = Color.Transparent
-                                        If ComHandleChk() = True Then
+                                        If Comchk.ComHandleChk() = True Then
                                             BCSPort.PortClose()
                                             ComStat = ComStat And (Not &H2)
                                         End If
@@ -790,7 +790,7 @@ Partial Module Header
                                     MainDisp.ToolStripStateMsg.Text = ""
                                     MainDisp.ToolStripStateMsg.BackColor = Color.Transparent
                                     download_flag = False
-                                    If ComHandleChk() = True Then
+                                    If Comchk.ComHandleChk() = True Then
                                         BCSPort.PortClose()
                                         ComStat = ComStat And (Not &H2)
                                     End If
@@ -844,7 +844,7 @@ Partial Module Header
                                 MainDisp.Enabled = False
                             End If
                             resetcom_errormemory()
-                            AllKmkSet(KmkSet)
+                            Comchk.AllKmkSet(KmkSet)
                             If download_flag = True Then
                                 For i = 0 To 5
                                     Application.DoEvents()
@@ -893,7 +893,7 @@ Partial Module Header
                                 onlining_error = False
                                 OckStat = (OckStat And (Not &H80))
                                 Application.UseWaitCursor = False
-                                If ComHandleChk() = True Then
+                                If Comchk.ComHandleChk() = True Then
                                     BCSPort.PortClose()
                                     ComStat = ComStat And (Not &H2)
                                 End If
@@ -903,7 +903,7 @@ Partial Module Header
                                 Subdisp_Wait.Refresh()
                                 MainDisp.Enabled = False
                                 Count = 0
-                                AllData_RD(KmkSet)
+                                Comchk.AllData_RD(KmkSet)
                                 MonStat2 = MonStat2 And (Not &H1)
                                 Do
                                     Application.DoEvents()
@@ -922,7 +922,7 @@ Partial Module Header
                             End If
                         Case Else
                             resetcom_errormemory()
-                            AllKmkSet(KmkSet)
+                            Comchk.AllKmkSet(KmkSet)
                             MonStat2 = (MonStat2 And (Not &H1))
                             ' Only items up to AdrNo_all are read back after a single write. Items
                             ' 72 and 140 trigger a full read with the wait form, 118 and 119 are
@@ -938,7 +938,7 @@ Partial Module Header
                                         Subdisp_Wait.Refresh()
                                         MainDisp.Enabled = False
                                         Count = 0
-                                        AllData_RD(KmkSet)
+                                        Comchk.AllData_RD(KmkSet)
                                         For i = 0 To 5
                                             Application.DoEvents()
                                             Thread.Sleep(100)
@@ -956,8 +956,8 @@ Partial Module Header
                                         RunStat = (RunStat And (Not &H100))
                                     Case 118, 119
                                     Case 139
-                                        AllData_RD(KmkSet)
-                                        OneKmkRD(126)
+                                        Comchk.AllData_RD(KmkSet)
+                                        Comchk.OneKmkRD(126)
                                     Case 140
                                         MonStat = (MonStat Or &H10)
                                         Subdisp_Wait.Label3.Text = My.Resources.msg049
@@ -965,7 +965,7 @@ Partial Module Header
                                         Subdisp_Wait.Refresh()
                                         MainDisp.Enabled = False
                                         Count = 0
-                                        AllData_RD(KmkSet)
+                                        Comchk.AllData_RD(KmkSet)
                                         For i = 0 To 5
                                             Application.DoEvents()
                                             Thread.Sleep(100)
@@ -981,7 +981,7 @@ Partial Module Header
                                         Next
                                         RunStat = (RunStat And (Not &H100))
                                     Case Else
-                                        AllData_RD(KmkSet)
+                                        Comchk.AllData_RD(KmkSet)
                                 End Select
 
                             End If
@@ -1035,17 +1035,17 @@ Partial Module Header
                         Subdisp_Wait.Refresh()
                         MainDisp.Enabled = False
                     End If
-                    alldataread_block()
+                    Comchk.alldataread_block()
                     ' DataRD(134) values up to 6 and from 1000 to 1003 are accepted. Any other
                     ' value, or an empty one, triggers a separate read of item 141. Examples: 7
                     ' and 1004 cause the extra read, 1001 does not.
                     If ((Val(DataRD(134)) > 6) AndAlso (Val(DataRD(134)) < 1000)) OrElse (Val(DataRD(134)) > 1003) OrElse DataRD(134) = "" Then
-                        OneKmkRD(141)
+                        Comchk.OneKmkRD(141)
 
                     End If
-                    copyblocktodataRD()
+                    Comchk.copyblocktodataRD()
 
-                    Protocol_Update1()
+                    Comchk.Protocol_Update1()
                     ' Until count_block reaches 14 the state stays DOREAD, so the next pass calls
                     ' alldataread_block again. Only a complete read refreshes the screen and the
                     ' ranges.
@@ -1235,7 +1235,7 @@ Partial Module Header
                     ' (DataRD(129)) holds the address of one changed item, which is turned into
                     ' four hex digits and looked up in Com_Kmk.
                     If (STATUS And &H8000S) = &H8000S Then
-                        OneKmkRD_changedkmk(130)
+                        Comchk.OneKmkRD_changedkmk(130)
 
                         ' Right("0000" & Hex(x), 4) pads to four digits, e.g. 26 gives "001A";
                         ' values above &HFFFF keep only their last four digits.
@@ -1253,12 +1253,12 @@ Partial Module Header
                                 ' DataRD(84), so a switch to or from 19 can be detected.
                                 DataRDcom_0085_temp = DataRD(84)
                             End If
-                            OneKmkRD(__putout_adress_kmknumber)
+                            Comchk.OneKmkRD(__putout_adress_kmknumber)
 
                             ' Item 45 also refreshes item 115, but only while DataRD(134) is 4.
                             If __putout_adress_kmknumber = 45 Then
                                 If DataRD(134) = 4 Then
-                                    OneKmkRD(115)
+                                    Comchk.OneKmkRD(115)
                                 End If
                             End If
                             If __putout_adress_kmknumber = 85 Then
@@ -1268,7 +1268,7 @@ Partial Module Header
                                 ' drops that channel when &H100 is clear. Item 107 is re-read in
                                 ' either case.
                                 If Val(DataRDcom_0085_temp) <> 19 AndAlso DataRD(84) = 19 Then
-                                    OneKmkRD(136)
+                                    Comchk.OneKmkRD(136)
                                     If (OPUSENew And &H100) Then
                                         'グラフ入力ラインの削除
                                         Graph.graph_remove()
@@ -1287,7 +1287,7 @@ Partial Module Header
                                     End If
 
                                 ElseIf Val(DataRDcom_0085_temp) = 19 AndAlso DataRD(84) <> 19 Then
-                                    OneKmkRD(136)
+                                    Comchk.OneKmkRD(136)
                                     If (OPUSENew And &H100) = 0 Then
                                         'グラフ入力ラインの削除
                                         Graph.graph_remove()
@@ -1301,19 +1301,19 @@ Partial Module Header
 
                                 End If
 
-                                OneKmkRD(107)
+                                Comchk.OneKmkRD(107)
 
                             End If
                             If __putout_adress_kmknumber = 84 Then
 
-                                OneKmkRD(107)
+                                Comchk.OneKmkRD(107)
 
                             End If
 
                             ' Item 130 is read again. "0000" means all changes are handled and
                             ' DOSHOW follows; otherwise the state stays DOREAD_CHANGEDADD and the
                             ' next pass handles the next address.
-                            OneKmkRD_changedkmk(130)
+                            Comchk.OneKmkRD_changedkmk(130)
 
                             __putout_adress = Right("0000" & Hex(DataRD(129)), 4)
 
@@ -1326,7 +1326,7 @@ Partial Module Header
                             ' successful write leaves this state; a failed one repeats it on the
                             ' next pass.
                             resetcom_errormemory()
-                            If OneKmkSet(138, Com_Kmk(138), "0001", False, False, 255, 0, 0) Then
+                            If Comchk.OneKmkSet(138, Com_Kmk(138), "0001", False, False, 255, 0, 0) Then
                                 If (MonStat And &H8) Then MainDisp.tmMain.Start()
                                 CommState = CState.DOSHOW
                             End If
@@ -1337,7 +1337,7 @@ Partial Module Header
                     End If
 
                 Case CState.DOCHECK
-                    If ComHandleChk() = True Then
+                    If Comchk.ComHandleChk() = True Then
 
                         ' Every third attempt uses the USB-mode settings. With shinkocheck at 0 or
                         ' 1, LoadComSet is used and the counter goes up; at 2 the USB mode is used
@@ -1345,17 +1345,17 @@ Partial Module Header
                         ' as it is, so the attempt repeats on the next pass.
                         If shinkocheck = 2 Then
                             shinkocheck = 0
-                            LoadComSet_USBmode_shinko()
-                            Protocol_Update_USBmode()
+                            Comchk.LoadComSet_USBmode_shinko()
+                            Comchk.Protocol_Update_USBmode()
                         Else
                             shinkocheck = shinkocheck + 1
-                            LoadComSet()
-                            Protocol_Update1()
+                            Comchk.LoadComSet()
+                            Comchk.Protocol_Update1()
                         End If
-                        If SetComChk1() = True Then
-                            ComInfo()
+                        If Comchk.SetComChk1() = True Then
+                            Comchk.ComInfo()
                             ' A device whose options do not match is left offline.
-                            If OptionChk() = True Then
+                            If Comchk.OptionChk() = True Then
                             Else
                                 result = MsgBox(My.Resources.msgbox074 + vbCrLf +
                                                 My.Resources.msgbox080, 2 Or MsgBoxStyle.YesNo, My.Resources.msg000)
@@ -1402,10 +1402,10 @@ Partial Module Header
 
                             OCK.Sdt.strKoumoku = Com_Kmk(131)
                             OCK.strRecv _
-                            = SendDT(OCK.Sdt.strAdr, OCK.Sdt.strSub,
+                            = Comchk.SendDT(OCK.Sdt.strAdr, OCK.Sdt.strSub,
                                                     OCK.Sdt.strCommand.Read, OCK.Sdt.strKoumoku, "", OCK.Sdt.Retry, OCK.Sdt.strDatanum, OCK.Sdt.strBytenum)
 
-                            OCK.GetOK = CType(ComErrMk(OCK.strRecv), Ecst)
+                            OCK.GetOK = CType(Comchk.ComErrMk(OCK.strRecv), Ecst)
                             If (OCK.GetOK = Ecst._OK) Then
                                 DataRD(130) = Val("&H" & BCSPort.GetNData(Nothing, 1))
                                 STATUS = DataRD(130)
@@ -1413,7 +1413,7 @@ Partial Module Header
                                 ' This follows the DOREAD_CHANGEDADD handling, but item 140 and
                                 ' all other changed items are dealt with here.
                                 If (STATUS And &H8000S) Then
-                                    OneKmkRD_changedkmk(130)
+                                    Comchk.OneKmkRD_changedkmk(130)
 
                                     Dim strold As String
                                     strold = Right("0000" & Hex(DataRD(129)), 4)
@@ -1425,10 +1425,10 @@ Partial Module Header
                                     If strold = Com_Kmk(140) Then
                                         OCK.Sdt.strKoumoku = Com_Kmk(132)
                                         OCK.strRecv _
-                                        = SendDT(OCK.Sdt.strAdr, OCK.Sdt.strSub,
+                                        = Comchk.SendDT(OCK.Sdt.strAdr, OCK.Sdt.strSub,
                                                     OCK.Sdt.strCommand.Read, OCK.Sdt.strKoumoku, "", OCK.Sdt.Retry, OCK.Sdt.strDatanum, OCK.Sdt.strBytenum)
 
-                                        OCK.GetOK = CType(ComErrMk(OCK.strRecv), Ecst)
+                                        OCK.GetOK = CType(Comchk.ComErrMk(OCK.strRecv), Ecst)
                                         'OK ステータス
                                         If (OCK.GetOK = Ecst._OK) Then
                                             DataRD(131) = Val("&H" & BCSPort.GetNData(Nothing, 1))
@@ -1438,7 +1438,7 @@ Partial Module Header
 
                                                 '全データリードの直前に　ALL Set
                                                 resetcom_errormemory()
-                                                If OneKmkSet(138, Com_Kmk(138), "0001", False, False, 255, 0, 0) Then
+                                                If Comchk.OneKmkSet(138, Com_Kmk(138), "0001", False, False, 255, 0, 0) Then
 
                                                     If Subdisp_Wait.Visible = False Then
                                                         Subdisp_Wait.WaitBar.Maximum = 14
@@ -1450,14 +1450,14 @@ Partial Module Header
 
                                                     graphupdate_flg = True
 
-                                                    alldataread_block()
+                                                    Comchk.alldataread_block()
 
                                                     If ((Val(DataRD(134)) > 6) AndAlso (Val(DataRD(134)) < 1000)) OrElse (Val(DataRD(134)) > 1003) OrElse DataRD(134) = "" Then
-                                                        OneKmkRD(141)
+                                                        Comchk.OneKmkRD(141)
 
                                                     End If
-                                                    copyblocktodataRD()
-                                                    Protocol_Update1()
+                                                    Comchk.copyblocktodataRD()
+                                                    Comchk.Protocol_Update1()
                                                     If count_block = 14 Then
 
                                                         KatameChk()
@@ -1596,8 +1596,8 @@ Partial Module Header
                                     If __putout_adress_kmknumber > 0 AndAlso strold <> "0000" Then
                                         MainDisp.uploadlbl.Visible = True ''＊＊"upload"20230324追記
                                         Application.UseWaitCursor = True
-                                        OneKmkRD(__putout_adress_kmknumber)
-                                        OneKmkRD_changedkmk(130)
+                                        Comchk.OneKmkRD(__putout_adress_kmknumber)
+                                        Comchk.OneKmkRD_changedkmk(130)
 
                                         Dim __new_putout_adress As String
 
@@ -1781,7 +1781,7 @@ Partial Module Header
                         RunStat = (RunStat And (Not &H100))
                         If (MonStat And &H1) Then
                             MonStat = (MonStat Or &H4)
-                            If ComHandleChk() = True Then
+                            If Comchk.ComHandleChk() = True Then
                                 MonStat = MonStat Or &H8
 
                                 MainDisp.onlinebut.Enabled = False
@@ -1843,14 +1843,14 @@ Partial Module Header
                         ' user writes under MonStat &H400.
                         If (MonStat And &H8) Then
                             If (ComStat And &H1000) Then
-                                Monitor_Idle()
+                                Comchk.Monitor_Idle()
                             End If
                             If (MonStat And &H200) Then
                                 If (STATUS And &H200) Then
                                     If (MultiStat And 1) = 0 Then   '初回読込
                                         MultiStat = MultiStat Or 1
                                         MonStat = MonStat Or &H10
-                                        OneKmkRD(33)
+                                        Comchk.OneKmkRD(33)
                                         CommState = CState.DOSHOW
                                         MonStat = MonStat And (Not &H200)
                                         Exit Select
@@ -1859,7 +1859,7 @@ Partial Module Header
                                     MultiStat = (MultiStat And Not 1)
                                     If (STATUS And &H8000S) = 0 Then  '設定状態
 
-                                        OneKmkRD(33)
+                                        Comchk.OneKmkRD(33)
                                         CommState = CState.DOSHOW
 
                                         If MainDisp.BCSBut(33).Enabled = False Then
@@ -1874,7 +1874,7 @@ Partial Module Header
                                 End If
 
                                 If (STATUS And &H8000S) = &H8000S Then
-                                    OneKmkRD_changedkmk(130)
+                                    Comchk.OneKmkRD_changedkmk(130)
 
                                     Dim strold As String
                                     strold = Right("0000" & Hex(DataRD(129)), 4)
@@ -1898,7 +1898,7 @@ Partial Module Header
                                                 Subdisp_Wait.Refresh()
                                                 MainDisp.Enabled = False
                                             End If
-                                            AllData_RD(72)
+                                            Comchk.AllData_RD(72)
                                             For i = 0 To 5
                                                 Application.DoEvents()
                                                 Thread.Sleep(100)
@@ -1910,7 +1910,7 @@ Partial Module Header
                                             CommState = CState.DOSHOW
                                         ElseIf strold = Com_Kmk(140) Then
                                             resetcom_errormemory()
-                                            If OneKmkSet(138, Com_Kmk(138), "0001", False, False, 255, 0, 0) Then
+                                            If Comchk.OneKmkSet(138, Com_Kmk(138), "0001", False, False, 255, 0, 0) Then
 
                                                 If Subdisp_Wait.Visible = False Then
                                                     Subdisp_Wait.WaitBar.Maximum = 14
@@ -1920,14 +1920,14 @@ Partial Module Header
                                                     MainDisp.Enabled = False
                                                 End If
 
-                                                alldataread_block()
+                                                Comchk.alldataread_block()
 
                                                 If ((Val(DataRD(134)) > 6) AndAlso (Val(DataRD(134)) < 1000)) OrElse (Val(DataRD(134)) > 1003) OrElse DataRD(134) = "" Then
-                                                    OneKmkRD(141)
+                                                    Comchk.OneKmkRD(141)
 
                                                 End If
-                                                copyblocktodataRD()
-                                                Protocol_Update1()
+                                                Comchk.copyblocktodataRD()
+                                                Comchk.Protocol_Update1()
                                                 If count_block = 14 Then
                                                     KatameChk()
                                                     ParaChk()
@@ -2097,7 +2097,7 @@ Partial Module Header
                                 ElseIf (OckStat And &H80) Then
                                     ' While the device is busy, the full write is not started:
                                     ' download_flag is set and the request bits are dropped.
-                                    If OckByzyChk() = True Then
+                                    If Comchk.OckByzyChk() = True Then
 
                                         download_flag = True
                                         OckStat = OckStat And Not (&H80)
