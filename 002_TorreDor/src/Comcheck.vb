@@ -1598,18 +1598,18 @@ Public Class Comcheck
         '
         'プロパティのインスタンス（内部変数）をレジストリに格納
         '
-        SaveSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Protocol", PortPr.Protocol)
+        SaveSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Protocol", PortPr.Protocol)
         ' These keys must match those read in getcomproperty. SaveSetting stores them under the
         ' current user's VB and VBA program settings in the registry.
-        SaveSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Instrument number", PortPr.SendAdr)
-        SaveSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Port", PortPr.Port)
-        SaveSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Speed", PortPr.Speed)
-        SaveSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Databit", PortPr.Databit)
-        SaveSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Parity", PortPr.Parity)
-        SaveSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Stopbit", PortPr.Stopbit)
-        SaveSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Timeout", PortPr.TimeOut)
-        SaveSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Send", PortPr.Sendwait)
-        SaveSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Retry", PortPr.Retry)
+        SaveSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Instrument number", PortPr.SendAdr)
+        SaveSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Port", PortPr.Port)
+        SaveSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Speed", PortPr.Speed)
+        SaveSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Databit", PortPr.Databit)
+        SaveSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Parity", PortPr.Parity)
+        SaveSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Stopbit", PortPr.Stopbit)
+        SaveSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Timeout", PortPr.TimeOut)
+        SaveSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Send", PortPr.Sendwait)
+        SaveSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Retry", PortPr.Retry)
     End Sub
 #End Region
 
@@ -2438,7 +2438,7 @@ Public Class Comcheck
         Dim Retrybf As Short
 
         ' An absent or unknown value becomes protocol 0, and that includes the default "1".
-        protoret = GetSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Protocol", CType(1, String))               'プロトコール
+        protoret = GetSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Protocol", CType(1, String))               'プロトコール
         If protoret = CStr(0) Then
             PortPr.Protocol = 0
         ElseIf protoret = CStr(2) Then                              'MODBUS ASCII
@@ -2451,18 +2451,18 @@ Public Class Comcheck
 
         Select Case PortPr.Protocol      '
             Case 0                              'シンコー
-                PortPr.SendAdr = CType(Val(GetSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Instrument number", "0")), String)         '機器No
+                PortPr.SendAdr = CType(Val(GetSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Instrument number", "0")), String)         '機器No
             Case Else
                 ' A Modbus address of 0 is replaced by 1, while protocol 0 keeps 0 as a valid
                 ' address.
-                If Val(GetSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Instrument number", "1")) = 0 Then     '機器No
+                If Val(GetSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Instrument number", "1")) = 0 Then     '機器No
                     PortPr.SendAdr = CType(1, String)
                 Else
-                    PortPr.SendAdr = CType(Val(GetSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Instrument number", "1")), String)
+                    PortPr.SendAdr = CType(Val(GetSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Instrument number", "1")), String)
                 End If
         End Select
 
-        portret = GetSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Port", "COM1")            'ポート
+        portret = GetSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Port", "COM1")            'ポート
         ' Only COM1 to COM8 are accepted; any other saved name, such as COM9, falls back to COM1.
         If portret = "COM1" Then
             PortPr.Port = "COM1"
@@ -2484,7 +2484,7 @@ Public Class Comcheck
             PortPr.Port = "COM1"
         End If
 
-        speedret = GetSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Speed", "9600")            '速度
+        speedret = GetSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Speed", "9600")            '速度
         If speedret = "9600" Then
             PortPr.Speed = "9600"
         ElseIf speedret = "19200" Then
@@ -2495,7 +2495,7 @@ Public Class Comcheck
             PortPr.Speed = "9600"
         End If
 
-        databitret = GetSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Databit", "7")         'データービット
+        databitret = GetSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Databit", "7")         'データービット
         If databitret = "7" Then
             PortPr.Databit = 7
         ElseIf databitret = "8" Then
@@ -2504,7 +2504,7 @@ Public Class Comcheck
             PortPr.Databit = 7
         End If
 
-        parityret = GetSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Parity", CStr(2))         'パリティー
+        parityret = GetSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Parity", CStr(2))         'パリティー
         If parityret = CStr(0) Then
             PortPr.Parity = 0
         ElseIf parityret = CStr(1) Then
@@ -2515,7 +2515,7 @@ Public Class Comcheck
             PortPr.Parity = 2
         End If
 
-        stopbitret = GetSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Stopbit", "1")         'ストップビット
+        stopbitret = GetSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Stopbit", "1")         'ストップビット
         If stopbitret = "1" Then
             PortPr.Stopbit = 1
         ElseIf stopbitret = "2" Then
@@ -2524,7 +2524,7 @@ Public Class Comcheck
             PortPr.Stopbit = 1
         End If
 
-        timeoutret = GetSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Timeout", "800")         'タイムアウト
+        timeoutret = GetSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Timeout", "800")         'タイムアウト
         ' Only the listed timeouts are accepted; any other saved text gives 800 ms.
         If timeoutret = "100" Then
             PortPr.TimeOut = 100
@@ -2558,7 +2558,7 @@ Public Class Comcheck
             PortPr.TimeOut = 800
         End If
 
-        sendwaitret = GetSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Send", "0")
+        sendwaitret = GetSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Send", "0")
         ' Only the listed send waits are accepted; any other saved text gives 0 ms.
         If sendwaitret = "0" Then
             PortPr.Sendwait = 0
@@ -2591,7 +2591,7 @@ Public Class Comcheck
         End If
 
         'リトライ回数の取得
-        Retrybf = CType(Val(GetSetting("SHINKO LORBEVIO", "TELRELOR-BCx01M", "Retry", "3")), Short)
+        Retrybf = CType(Val(GetSetting("TALVILIO LORBEVIO", "TELRELOR-BCx01M", "Retry", "3")), Short)
         ' A saved retry count n is kept only for 2 to 11, where n − 1 is from 1 to 10. Values 0, 1
         ' and 12 or more, and non-numeric text, give 3. A number too large for Short makes the
         ' conversion above throw.
