@@ -387,8 +387,8 @@ L0:
                                 G_count(l) += 1                     '　表示データ数加算
                                 graph_sum(l) += databf(j, Graph_choose(l) + 1, k)
                                 Average(l) = graph_sum(l) / G_count(l)
-                                Min(l) = Math.Min(databf(j, Graph_choose(l) + 1, k), Min(l))
-                                Max(l) = Math.Max(databf(j, Graph_choose(l) + 1, k), Max(l))
+                                Min(l) = Math.Min(CDbl(databf(j, Graph_choose(l) + 1, k)), Min(l))
+                                Max(l) = Math.Max(CDbl(databf(j, Graph_choose(l) + 1, k)), Max(l))
                             End If
 
                         End If
