@@ -114,6 +114,9 @@ Partial Public Class MainDisp
 
         ' この呼び出しは、Windows フォーム デザイナで必要です。
         InitializeComponent()
+        ' The item groups are sized from the tab pages (BtnTxtlbl_Make); Mono sizes a page only when the
+        ' tab control's handle exists, so each page takes the control's display area here.
+        For Each tp As TabPage In TabControl1.TabPages : tp.Bounds = TabControl1.DisplayRectangle : Next
 
         ' InitializeComponent() 呼び出しの後で初期化を追加します。
         CommGroup_Make()

@@ -124,4 +124,26 @@ Partial Public Class MainDisp
             If level < 5 AndAlso Not TypeOf c Is uctPTNGuide Then SizeLevel(c, level + 1, count, save)
         Next
     End Sub
+    ''' <summary>
+    ''' What the window needs once it is shown: the communication-state banner and the communication
+    ''' information panel start hidden; DOC5CHK and cominfo_but show them when they are wanted.
+    ''' </summary>
+    Private Sub MainDisp_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        GrBox_ComState.Visible = False
+        comgrb.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' The tab control is drawn by the program (OwnerDrawFixed): each tab shows its page's caption,
+    ''' the selected one on the active button colour.
+    ''' </summary>
+    Private Sub TabControl1_DrawItem(ByVal sender As Object, ByVal e As DrawItemEventArgs) Handles TabControl1.DrawItem
+        Dim back As Color = If(e.Index = TabControl1.SelectedIndex, Color.White, ButtonColor)
+        Using brush As New SolidBrush(back)
+            e.Graphics.FillRectangle(brush, e.Bounds)
+        End Using
+        TextRenderer.DrawText(e.Graphics, TabControl1.TabPages(e.Index).Text, TabControl1.Font, e.Bounds, Color.Black,
+                              TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+    End Sub
+
 End Class
