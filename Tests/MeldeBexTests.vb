@@ -37,22 +37,22 @@ Public Class MeldeBexTests
         Dim comm As New STDComm
         ' own format: ACK adr sub cmd item(4) data... cs(2) ETX
         Dim own = Chr(6) & "0 $0001" & "00120034" & "AB" & Chr(3)
-        comm.SelectProtocol = 3
+        comm.SelectProtocol = 0
         Assert.Equal("0012", comm.GetNData(own, 1))
         Assert.Equal("0034", comm.GetNData(own, 2))
         Assert.Equal("", comm.GetNData(own, 3))
         Assert.Equal(2, comm.isDataNum(own))
         ' Modbus ASCII: ':' adr func count data... LRC CR LF
         Dim ascii = ":010304" & "00120034" & "B2" & vbCrLf
-        comm.SelectProtocol = 1
+        comm.SelectProtocol = 2
         Assert.Equal("0012", comm.GetNData(ascii, 1))
         Assert.Equal("00120034", comm.GetNData(ascii, 0))
         Assert.Equal(2, comm.isDataNum(ascii))
         ' Modbus RTU reply as hex text, CRC excluded
-        comm.SelectProtocol = 2
+        comm.SelectProtocol = 3
         Assert.Equal("0034", comm.GetNData("010304" & "00120034" & "ABCD", 2))
         ' MEWTOCOL: '%' adr '$' RD data cs CR, bytes swapped by word
-        comm.SelectProtocol = 0
+        comm.SelectProtocol = 1
         Assert.Equal("34127856", comm.GetNData("%01$RD12345678" & "AB" & vbCr, 0))
         Assert.Equal(2, comm.isDataNum("%01$RD12345678" & "AB" & vbCr))
     End Sub

@@ -7,8 +7,7 @@ Module Header
     'シリアルポートの状態を表す
     Public Enum ProtocolMode
         ''' <summary>
-        ''' Member order matches PRC, and SelectProtocol treats the protocol as 0 MEW, 1 ASCII, 2
-        ''' RTU, 3 TALVILIO.
+        ''' Member order matches PRC. SelectProtocol numbers them 0 TALVILIO, 1 MEW, 2 ASCII, 3 RTU.
         ''' </summary>
         _MEW        'MEWTOCOLフォーマット
         _ASCII      'MODBUS　ASCII
@@ -169,15 +168,15 @@ Module Header
         Dim i As Integer
         Dim strhex As String
         intSum = 0
-        For i = 0 To strData.Length - 1
-            ' Each character is read as one hex digit, so any non-hex character throws.
-            intSum -= Convert.ToInt32(strData.Substring(i, 1), 16)
+        For i = 0 To strData.Length - 2 Step 2
+            ' Each pair of hex digits is one byte, so any non-hex character throws.
+            intSum -= Convert.ToInt32(strData.Substring(i, 2), 16)
         Next i
         intSum = intSum And &HFF
-        ' Example: "0103" gives -(0 + 1 + 0 + 3) = -4, which masks to &HFC, so the result is "FC".
-        ' A masked sum below &H10 yields only one digit.
+        ' Example: "0103" gives -(&H01 + &H03) = -4, which masks to &HFC, so the result is "FC".
+        ' A masked sum below &H10 is padded to two digits.
         strhex = Hex(intSum)
-        strhex = Right(strhex, 2)
+        strhex = Right("0" & strhex, 2)
 
         Mkchecksum3 = strhex
     End Function
@@ -194,7 +193,7 @@ Module Header
         intSum = &HFFFF
 
         'CRC(model RTU) check sum calc
-        For Io = 0 To (strData.Length - 1) / 2
+        For Io = 0 To strData.Length \ 2 - 1
 
             intBff1 = Val("&H" & strData.Substring(Io * 2, 2))
             intSum = intSum Xor intBff1
@@ -213,19 +212,23 @@ Module Header
 
         strhex = intSum.ToString("X4")
 
-        Io = Val("&H" & Mid$(strhex, 1, 2))
-        ' The low CRC byte comes first as two hex digits, and the high byte is appended as one raw
-        ' character. Example: CRC 1234 gives "34" & Chr(&H12).
-        strhex = CStr(strhex.Substring(2, 2)) & CStr(Chr(Io))
+        ' The low CRC byte comes first, then the high byte, both as two hex digits. Example: CRC
+        ' 1234 gives "3412".
+        strhex = CStr(strhex.Substring(2, 2)) & CStr(strhex.Substring(0, 2))
 
         Mkchecksum4 = strhex
     End Function
 
     Public Function Mkchecksum5(ByVal strData As String) As String
-        Dim intSum As Integer
+        ' CRC of received RTU bytes (one character each), returned as the two CRC characters in
+        ' the order they arrive, low byte first.
+        Dim i As Integer
         Dim strHex As String
-        intSum = &HFFFF
-        Mkchecksum5 = intSum.ToString("X4")
+        For i = 0 To strData.Length - 1
+            strHex &= Right("00" & Hex(AscW(strData.Substring(i, 1))), 2)
+        Next i
+        strHex = Mkchecksum4(strHex)
+        Mkchecksum5 = ChrW(CInt("&H" & strHex.Substring(0, 2))) & ChrW(CInt("&H" & strHex.Substring(2, 2)))
     End Function
 
     'チェックサム計算（独自フォーマット用）

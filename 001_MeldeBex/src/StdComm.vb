@@ -171,7 +171,7 @@ Public Class STDComm
         End Get
 
         Set(ByVal Value As Integer)
-            ' Applied as ReceivedBytesThreshold at PortOpen.
+            ' Applied as ReceivedBytesThreshold at PortOpen, except under Mono.
             STD.Comm.RThreshold = Value
         End Set
     End Property
@@ -1054,7 +1054,7 @@ Theend:
             mcomm.Handshake = STD.Comm.Handshake  'フロー制御
             mcomm.ReadBufferSize = STD.Comm.InputBufSize
             mcomm.WriteBufferSize = STD.Comm.OutputBufSize
-            mcomm.ReceivedBytesThreshold = STD.Comm.RThreshold
+            If Type.GetType("Mono.Runtime") Is Nothing Then mcomm.ReceivedBytesThreshold = STD.Comm.RThreshold ' Mono's setter throws NotImplementedException
 
             mcomm.Open()                                'シリアルポートをオープン
             ' RWcomm checks this bit before every exchange.
@@ -1440,11 +1440,12 @@ Theend:
     '
     Public Property SelectProtocol() As Integer
         Get
-            Return CInt(STD.Comm.Protocol)
+            Return (CInt(STD.Comm.Protocol) + 1) Mod 4
         End Get
         Set(ByVal value As Integer)
-            ' Example: 7 becomes 3 (TALVILIO), and -1 becomes 0 (MEW).
-            STD.Comm.Protocol = CType(System.Math.Max(0, System.Math.Min(3, value)), PRC)
+            ' The caller's numbers: 0 own format (TALVILIO), 1 MEW, 2 Modbus ASCII, 3 Modbus RTU.
+            ' Example: 7 becomes 3 (RTU), and -1 becomes 0 (TALVILIO).
+            STD.Comm.Protocol = CType((System.Math.Max(0, System.Math.Min(3, value)) + 3) Mod 4, PRC)
             '最大値・最小値の範囲に収める
         End Set
     End Property
