@@ -816,7 +816,7 @@ Partial Module Header
                         MainDisp.ToolStripStateMsg.Text = My.Resources.msgbox024
                         MainDisp.ToolStripStateCom.Text = "NG"
                         MainDisp.ToolStripStateCom.BackColor = Color.Red
-                        result = MsgBox(My.Resources.msgbox029, 2 Or MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, My.Resources.msg000)
+                        result = MsgBox(My.Resources.msgbox029, MsgBoxStyle.Critical Or MsgBoxStyle.Question, My.Resources.msg000)
                         MainDisp.ComOffline()
                         onoffenable_flg = False
                         CommState = CState.DOCONF
@@ -1085,7 +1085,7 @@ Partial Module Header
                             ' Six axis labels run from HightSet down to LowSet in five equal
                             ' steps. Example: HightSet 1000 and LowSet 0 give 1000, 800, 600, 400,
                             ' 200, 0.
-                            MainDisp.ziku_lbl(i).Text = Format((OCK.SHI.HightSet - (OCK.SHI.HightSet - OCK.SHI.LowSet) / 5 * i), CType(OCK.UDS.Point, String))
+                            MainDisp.ziku_lbl(i).Text = Format((OCK.SHI.HightSet - (OCK.SHI.HightSet - OCK.SHI.LowSet) / 5 * i), "F" & OCK.UDS.Point)
 
                         Next
 
@@ -1358,7 +1358,7 @@ Partial Module Header
                             If Comchk.OptionChk() = True Then
                             Else
                                 result = MsgBox(My.Resources.msgbox074 + vbCrLf +
-                                                My.Resources.msgbox080, 2 Or MsgBoxStyle.YesNo, My.Resources.msg000)
+                                                My.Resources.msgbox080, MsgBoxStyle.OkOnly, My.Resources.msg000)
                                 MainDisp.ComOffline()
                                 CommState = CState.DOCONF
                                 Exit Select
@@ -1485,7 +1485,7 @@ Partial Module Header
                                                         Next
                                                         For i = 0 To 5
 
-                                                            MainDisp.ziku_lbl(i).Text = Format((OCK.SHI.HightSet - (OCK.SHI.HightSet - OCK.SHI.LowSet) / 5 * i), CType(OCK.UDS.Point, String))
+                                                            MainDisp.ziku_lbl(i).Text = Format((OCK.SHI.HightSet - (OCK.SHI.HightSet - OCK.SHI.LowSet) / 5 * i), "F" & OCK.UDS.Point)
 
                                                         Next
 
@@ -1701,7 +1701,7 @@ Partial Module Header
                     'グラフ用の表示項目設定はOCKから
                     For i = 0 To 5
 
-                        MainDisp.ziku_lbl(i).Text = Format((OCK.SHI.HightSet - (OCK.SHI.HightSet - OCK.SHI.LowSet) / 5 * i), CType(OCK.UDS.Point, String))
+                        MainDisp.ziku_lbl(i).Text = Format((OCK.SHI.HightSet - (OCK.SHI.HightSet - OCK.SHI.LowSet) / 5 * i), "F" & OCK.UDS.Point)
 
                     Next
 
@@ -1954,7 +1954,7 @@ Partial Module Header
                                                     Next
                                                     For i = 0 To 5
 
-                                                        MainDisp.ziku_lbl(i).Text = Format((OCK.SHI.HightSet - (OCK.SHI.HightSet - OCK.SHI.LowSet) / 5 * i), CType(OCK.UDS.Point, String))
+                                                        MainDisp.ziku_lbl(i).Text = Format((OCK.SHI.HightSet - (OCK.SHI.HightSet - OCK.SHI.LowSet) / 5 * i), "F" & OCK.UDS.Point)
 
                                                     Next
 

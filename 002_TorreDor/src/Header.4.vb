@@ -503,8 +503,8 @@ Partial Module Header
                 If DataRD(90) = 2 Then                                                          '設定点数＝２点設定の場合
                     DataRD(91) = "1000"                                                         '計測上限
                     DataRD(92) = "0"                                                            '計測下限
+                    MainDisp.BCSLbl(91).Text = "%"                                              '単位
                     MainDisp.BCSLbl(92).Text = "%"                                              '単位
-                    MainDisp.BCSLbl(93).Text = "%"                                              '単位
                 Else
                     If DataRD(90) = 3 Then
                         Dim Max, Min As Single                                                  '計測範囲幅用(液位センサ）

@@ -193,7 +193,7 @@ Partial Module Header
             End Select
         Next i
 
-        If (6 < DataRD(134) AndAlso DataRD(134) < 1000) Or 1003 < DataRD(134) Or DataRD(134) = "" Then
+        If DataRD(134) = "" OrElse (6 < DataRD(134) AndAlso DataRD(134) < 1000) OrElse 1003 < DataRD(134) Then
             If DataRD(AdrNo_all - 1) = Nothing Then DataRD(AdrNo_all - 1) = 0
             ' Box 117 is filled from the last of all AdrNo_all entries, as command AdrNo_all, for
             ' DataRD(134) from 7 to 999 or above 1003.

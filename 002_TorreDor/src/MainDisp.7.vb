@@ -387,7 +387,7 @@ Partial Public Class MainDisp
       ' ignored.
       If (MonStat And &H8S) <> 0 Then
           If (MonStat2 And &H2S) Then
-              result = MsgBox(My.Resources.msgbox030, MsgBoxStyle.YesNo + MsgBoxStyle.AbortRetryIgnore, My.Resources.msg000)
+              result = MsgBox(My.Resources.msgbox030, MsgBoxStyle.OkOnly, My.Resources.msg000)
               Exit Sub
           End If
       End If
@@ -475,13 +475,13 @@ Partial Public Class MainDisp
   End Sub
   Private Sub upload()
       If (MonStat And &H8S) = 0 Then
-          MsgBox(My.Resources.msgbox033, MsgBoxStyle.YesNo + MsgBoxStyle.AbortRetryIgnore, My.Resources.msg000)
+          MsgBox(My.Resources.msgbox033, MsgBoxStyle.OkOnly, My.Resources.msg000)
       Else
           Dim result As String
           ' An online error or MonStat2 bit &H2 blocks the upload. The message answer is
           ' ignored.
           If ((MonStat2 And &H2S) Or onlining_error = True) Then
-              result = MsgBox(My.Resources.msgbox035, MsgBoxStyle.YesNo + MsgBoxStyle.AbortRetryIgnore, My.Resources.msg000)
+              result = MsgBox(My.Resources.msgbox035, MsgBoxStyle.OkOnly, My.Resources.msg000)
               Exit Sub
           End If
           If (OckStat And &H80S) Then
@@ -493,7 +493,7 @@ Partial Public Class MainDisp
           OCK.strRecv = Comchk.SendDT(OCK.Sdt.strAdr, OCK.Sdt.strSub, OCK.Sdt.strCommand.Write, OCK.Sdt.strKoumoku, "0001", 3, OCK.Sdt.strDatanum, OCK.Sdt.strBytenum)
           OCK.GetOK = Comchk.ComErrMk(OCK.strRecv)
           If OCK.GetOK = Ecst._KeyStat Then
-              result = MsgBox(My.Resources.msgbox036, MsgBoxStyle.YesNo + MsgBoxStyle.AbortRetryIgnore, My.Resources.msg000)
+              result = MsgBox(My.Resources.msgbox036, MsgBoxStyle.OkOnly, My.Resources.msg000)
               Exit Sub
           End If
           result = MsgBox(My.Resources.msgbox034, MsgBoxStyle.YesNo + MsgBoxStyle.Question, My.Resources.msg000)
@@ -528,7 +528,7 @@ Partial Public Class MainDisp
       iCnt = 1
       ' A settings file cannot be loaded while online.
       If (MonStat And &H8S) Then
-          MsgBox(My.Resources.msgbox055, MsgBoxStyle.YesNo + MsgBoxStyle.AbortRetryIgnore, My.Resources.msg000)
+          MsgBox(My.Resources.msgbox055, MsgBoxStyle.OkOnly, My.Resources.msg000)
           Textbox_File(0).Text = ""
       Else
       replyN = MsgBox(My.Resources.msgbox054, MsgBoxStyle.YesNo + vbCritical + vbQuestion, My.Resources.msg000)
@@ -543,13 +543,10 @@ Partial Public Class MainDisp
                       Opf.DefaultExt = ".b2td"
                       Opf.FileName = ""
                       Dim dr As DialogResult = .ShowDialog()
-                      If (dr = DialogResult.OK) Then
-                          ReadFile(.FileName)
-
+                      ' A cancelled or failed load leaves the data, the file name and the flags as they were.
+                      If (dr <> DialogResult.OK) OrElse ReadFile(.FileName) = False Then
+                          Exit Sub
                           End If
-                          ' This runs whether or not the dialog returned OK. On cancel FileName
-                          ' stays empty, the loop is skipped with iCnt = 1, and the label is
-                          ' cleared.
                           strpath = .FileName
 
                           ' Grows the tail until it contains a backslash; the name is then that

@@ -39,14 +39,14 @@ Partial Public Class MainDisp
                                             MonStat = MonStat Or &H80
                                         Else
                                             MonStat = MonStat And (Not &H80)
-                                            msgboxsel = MsgBox(My.Resources.msgbox029, MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.AbortRetryIgnore, My.Resources.msg000)     '機器と接続されていない可能性があります。オフラインモードに移行しますか？
+                                            msgboxsel = MsgBox(My.Resources.msgbox029, MsgBoxStyle.Question + MsgBoxStyle.Critical, My.Resources.msg000)     '機器と接続されていない可能性があります。オフラインモードに移行しますか？
                                             ComOffline()
                                             Exit Sub
                                         End If
 
                                     Else
                                         ComStat = ComStat And (Not &H4000)
-                                        msgboxsel = MsgBox(My.Resources.msgbox029, MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.AbortRetryIgnore, My.Resources.msg000)     '機器と接続されていない可能性があります。オフラインモードに移行しますか？
+                                        msgboxsel = MsgBox(My.Resources.msgbox029, MsgBoxStyle.Question + MsgBoxStyle.Critical, My.Resources.msg000)     '機器と接続されていない可能性があります。オフラインモードに移行しますか？
                                         ComOffline()
                                         Exit Sub
                                     End If
@@ -147,7 +147,7 @@ Partial Public Class MainDisp
                                             ' Values from 7 to 999, values above 1003, or an empty
                                             ' value also need item 141. Values 0 to 6 and 1000 to
                                             ' 1003 skip it.
-                                            If (DataRD(134) > 6 And DataRD(134) < 1000) Or DataRD(134) > 1003 Or DataRD(134) = "" Then
+                                            If DataRD(134) = "" OrElse (DataRD(134) > 6 And DataRD(134) < 1000) OrElse DataRD(134) > 1003 Then
                                                 Comchk.OneKmkRD(141)
                                             End If
 
@@ -191,7 +191,7 @@ Partial Public Class MainDisp
                                                     ' Six labels step from HightSet down to LowSet in
                                                     ' five equal parts. With 100 and 0 this gives 100,
                                                     ' 80, 60, 40, 20, 0.
-                                                    ziku_lbl(k).Text = Format(OCK.SHI.HightSet - (OCK.SHI.HightSet - OCK.SHI.LowSet) / 5 * k, OCK.UDS.Point)
+                                                    ziku_lbl(k).Text = Format(OCK.SHI.HightSet - (OCK.SHI.HightSet - OCK.SHI.LowSet) / 5 * k, "F" & OCK.UDS.Point)
                                                 Next k
                                                 Dim Hanitxt As String
                                                 Hanitxt = MakeHani(123)             '温度範囲を取得

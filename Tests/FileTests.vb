@@ -1,0 +1,58 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports TorreDor
+
+' The settings-file and offline-edit jobs through the program's own routines; needs a display (xvfb).
+Public Class FileTests
+
+    <Fact>
+    Public Sub SavedFileLoadsBackAndAFailedLoadChangesNothing()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "FileTests.b2td")
+        If IO.File.Exists(path) Then IO.File.SetAttributes(path, IO.FileAttributes.Normal) : IO.File.Delete(path)
+        For i As Integer = 0 To AdrNo_all : DataRD(i) = CStr(i + 10) : Next
+        GetType(Header).GetMethod("SaveFileDT", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, {path})
+        DataRD(0) = "300" : DataRD(129) = "7"
+        Assert.True(ReadFile(path))
+        Assert.Equal("10", DataRD(0))
+        Assert.Equal("139", DataRD(129))
+        ' The monitor items 120 to 134 (but 130) are not taken from a file.
+        Assert.Null(DataRD(120))
+        ' A file that cannot be read leaves the data as it was.
+        DataRD(0) = "300"
+        Assert.False(ReadFile(path & ".missing"))
+        Assert.Equal("300", DataRD(0))
+    End Sub
+
+    <Fact>
+    Public Sub OfflineEditRefusesAValueOutsideTheRangeAndKeepsAnAcceptedOne()
+        ' Item 36 (derivative time) is a plain number from 0 to 1800, opened as a click on its row opens it.
+        Dim main As MainDisp = TorreDor.My.MyProject.Forms.MainDisp
+        Com_Sbt(36) = 0 : Com_Min(36) = 0 : Com_Max(36) = 1800 : DataRD(35) = "200" : MonStat = 0
+        GetType(MainDisp).GetMethod("BCSButton_Click", BindingFlags.NonPublic Or BindingFlags.Instance) _
+            .Invoke(main, {main.BCSBut(35), EventArgs.Empty})
+        Dim dialog As Subdisp_set = TorreDor.My.MyProject.Forms.Subdisp_set
+        ' The refusal is a message box; close it as a user would.
+        Dim refused As Integer
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms
+                                   If f.Modal Then refused += 1 : f.Close() : Exit For
+                               Next
+                           End Sub
+        t.Start()
+        dialog.txtSetDisp.Text = "2000" : dialog.txtSetDisp.Modified = True
+        dialog.cmdOk.Select()
+        Assert.Equal(1, refused)
+        Assert.Equal(0, MonStat And &H1000)
+        dialog.txtSetDisp.Select()
+        dialog.txtSetDisp.Text = "300" : dialog.txtSetDisp.Modified = True
+        dialog.cmdOk.Select()
+        dialog.cmdOk.PerformClick()
+        t.Stop()
+        Assert.Equal(1, refused)
+        ' Offline the value waits in OCK.Sdt until the monitor loop stores it (MonStat &H1000).
+        Assert.NotEqual(0, MonStat And &H1000)
+        MakeDataRD(OCK.Sdt.shtKmk, OCK.Sdt.shtData)
+        Assert.Equal("300", DataRD(35))
+    End Sub
+End Class
