@@ -1627,7 +1627,7 @@ Public Class Comcheck
         ComHandleChk = False
         strGetPortName = PortPr.Port        '＝＝＝保存のCOM　nr
 
-        myPorts = System.IO.Ports.SerialPort.GetPortNames()
+        myPorts = GetPortNames()
 
         If myPorts.Length > 0 Then           'COMあり
             ComStat = ComStat Or 8192
@@ -1720,7 +1720,7 @@ Public Class Comcheck
                         OCK.Sdt.strBytenum = "02"
                 End Select
 
-                myPorts = System.IO.Ports.SerialPort.GetPortNames()
+                myPorts = GetPortNames()
                 If myPorts.Length > 0 Then     'COMあり
                     ComStat = ComStat Or 8192
                 Else
@@ -1904,7 +1904,7 @@ Public Class Comcheck
         ComChk_NonC5 = False
 
         Try
-            myPorts = System.IO.Ports.SerialPort.GetPortNames()
+            myPorts = GetPortNames()
             If myPorts.Length > 0 Then           'COMあり
                 ComStat = ComStat Or 8192
             Else
@@ -2118,7 +2118,7 @@ Public Class Comcheck
 
         ComportChk1 = False
 
-        myPorts = System.IO.Ports.SerialPort.GetPortNames()
+        myPorts = GetPortNames()
 
         If myPorts.Length > 0 Then           'COMあり
             For Each port As String In myPorts            'すべての要素
