@@ -48,12 +48,13 @@ Partial Public Class MainDisp
           dr2.EndEdit()
           DS.DataTable2.Rows.Add(dr2)
           ' Index 0 is never reported. Rows 1 to 4 appear only when DataRD(101) is not 2, and
-          ' rows 5 to 31 only when it is 2. All later rows follow BtnVisible.
+          ' rows 5 to 31 only when it is 2. All later rows follow BtnVisible. Any RptNo other
+          ' than 0 (All data) reports every row from 1.
           For x = 1 To UBound(BtnVisible)
               '=====================================================================================================
               'content of report change
               'HolderType = 0(without holder)
-              If x > 0 And x < 5 Then
+              If RptNo = 0 AndAlso x > 0 And x < 5 Then
                   If DataRD(101) = 2 Then
                       Continue For
                   Else
@@ -76,11 +77,11 @@ Partial Public Class MainDisp
                       End If
                   End If
                   'HolderType = 1 (with holder)
-              ElseIf x > 4 And x < 32 Then
+              ElseIf RptNo = 0 AndAlso x > 4 And x < 32 Then
                   If DataRD(101) <> 2 Then
                       Continue For
                   End If
-              Else
+              ElseIf RptNo = 0 Then
                   If BtnVisible(x) = False Then
                       Continue For
                   End If

@@ -441,8 +441,10 @@ Public Class SubDisp_Com
             End If
         Else
             ' Closing without OK while the main window is disabled re-enables it and sets
-            ' CommState to DOINIT, so communication starts its initialisation again.
-            If (MainDisp.Enabled = False) Then
+            ' CommState to DOINIT, so communication starts its initialisation again. Shown
+            ' modally (DOPORT, from the menu), the main window reads as disabled under Mono too;
+            ' Cancel there only returns to DOSHOW.
+            If (MainDisp.Enabled = False) AndAlso Not Me.Modal Then
                 If (BtnOKFlg = False) Then
                     Call MsgBox(My.Resources.msgbox024 & vbCrLf & My.Resources.msgbox025, MsgBoxStyle.Critical, My.Resources.msg000)
                     MainDisp.Enabled = True

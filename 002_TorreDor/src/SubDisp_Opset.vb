@@ -156,12 +156,11 @@ Public Class SubDisp_Opset
         Me.Top = wTop
         Me.Left = wLeft
 
-        ' Only the low three bits are kept. The output1 and output2 type fields are rebuilt from
-        ' the buttons by the click handler.
-        tSETTYPE = SETTYPE And 7
-        ' Only &H600 is carried over. Every other option bit is rebuilt from the buttons on each
-        ' click.
-        tOPUSE = OPUSE And &H600
+        ' The choices start from the current words, so Change without a click changes nothing.
+        ' The click handler rebuilds the output1 and output2 type fields and every option bit but
+        ' &H600 (set only by the transmission and external setting buttons) from the buttons.
+        tSETTYPE = SETTYPE
+        tOPUSE = OPUSE
         TxtOut2Unit_RdBtnS.Enabled = True
         TxtOut2Unit_RdBtnA.Enabled = True
         ' VB "/" yields a Double, which is exact here because the masked value is a multiple of

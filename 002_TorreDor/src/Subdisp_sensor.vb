@@ -11,8 +11,8 @@ Public Class Subdisp_sensor
         DataGridView1.Columns(1).HeaderText = My.Resources.sensor_002
         closebut.Text = My.Resources.msg026
 
-        ' sensor_003 to sensor_017 hold one sensor each: its name, a tab, then its correction
-        ' coefficient.
+        ' sensor_003 to sensor_017 hold one sensor name each, in the order of the sensor types 0 to
+        ' 14. The program holds no coefficient values, so the second column stays empty.
         DataGridView1.Rows.Clear()
         For I As Integer = 0 To 14
             DataGridView1.Rows.Add(Split(My.Resources.ResourceManager.GetString("sensor_" & Format(I + 3, "000")), vbTab))
