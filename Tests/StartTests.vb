@@ -71,9 +71,7 @@ Public Class StartTests
         Dim trace = Path.Combine(dir, "Trace.dat")
         File.WriteAllText(trace, String.Join(",", File.ReadAllLines(trace).Take(23)) & ",")
         Run(dir, "", Sub(p)
-                         ' Port cannot be used; settings changed from the factory's? No; the controller does not respond.
-                         Assert.True(Shown("OK", "Return"))
-                         Assert.True(Shown("No", "Tab Return"))
+                         ' No COMn port in the folder: the cable is reported missing and the defaults load.
                          Assert.True(Shown("OK", "Return"))
                          Assert.True(Shown("123"))
                      End Sub)
