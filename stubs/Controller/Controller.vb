@@ -6,13 +6,15 @@
 ' 3 Modbus RTU. The address defaults to the program's: 0 for the own format, 1 for the others.
 ' The table starts from DadrBCS.dat's defaults (column 2 address in hex, column 7 default) and the
 ' product code 1736 at 0000. Reads return what is stored, writes store, and data "1234" written to
-' item 140's address restores the defaults. Lines "SET addr value" (address in hex, value in
-' decimal) written to the commands file change a register while it runs; the file is then deleted.
+' item 140's address restores the defaults; each stored write is printed ("stored addr value"). Lines
+' "SET addr value" (address in hex, value in decimal) written to the commands file change a register
+' while it runs, and "REFUSE addr" makes it refuse every later write there; the file is then deleted.
 Imports System.IO
 Imports System.Text
 
 Module Controller
     Private ReadOnly Table As New Dictionary(Of Integer, Integer)
+    Private ReadOnly Refused As New HashSet(Of Integer)
     Private ReadOnly Latin1 As Encoding = Encoding.GetEncoding(28591)
     Private TablePath As String = "DadrBCS.dat"
     Private Protocol As Integer
@@ -86,6 +88,11 @@ Module Controller
                             Table(CInt("&H" & w(1))) = CInt(w(2)) And &HFFFF
                         End SyncLock
                     End If
+                    If w.Length = 2 AndAlso w(0) = "REFUSE" Then
+                        SyncLock Table
+                            Refused.Add(CInt("&H" & w(1)))
+                        End SyncLock
+                    End If
                 Next
                 File.Delete(path)
             End If
@@ -119,10 +126,11 @@ Module Controller
         Next
     End Function
 
-    ' Stores one word; False when the address holds no register.
+    ' Stores one word; False when the address holds no register or is refused.
     Private Function Write(address As Integer, value As Integer) As Boolean
-        If Not Table.ContainsKey(address) Then Return False
+        If Not Table.ContainsKey(address) OrElse Refused.Contains(address) Then Return False
         Table(address) = value
+        Console.WriteLine("stored " & address.ToString("X4") & " " & value)
         If address = ResetAddress AndAlso value = &H1234 Then LoadDefaults()
         Return True
     End Function
