@@ -6,16 +6,22 @@ Imports MeldeBex
 ' STDComm keeps its settings and status in module fields, so these tests run one at a time.
 Public Class MeldeBexTests
 
+    ' Leaves the shared settings valid for the tests that open a port after these.
+    Private Sub ValidSettings(comm As STDComm)
+        comm.Port = "COM1" : comm.BaudRate = "9600" : comm.Parity = Parity.Even
+        comm.DataBit = "7" : comm.StopBit = StopBits.One : comm.Flow = Handshake.None
+    End Sub
+
     Private Function OpenError(setup As Action(Of STDComm)) As ComEventArgs
         Dim comm As New STDComm
         Dim got As ComEventArgs = Nothing
         AddHandler comm.ComEvent, Sub(s, e) got = e
-        comm.Port = "COM1" : comm.BaudRate = "9600" : comm.Parity = Parity.Even
-        comm.DataBit = "7" : comm.StopBit = StopBits.One : comm.Flow = Handshake.None
+        ValidSettings(comm)
         setup(comm)
         comm.ComMsgCheck = True
         Assert.False(comm.PortOpen())
         comm.ComMsgCheck = False
+        ValidSettings(comm)
         Return got
     End Function
 

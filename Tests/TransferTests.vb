@@ -39,8 +39,6 @@ Public Class TransferTests
             Assert.StartsWith("ready", lines(0))
             Environment.CurrentDirectory = folder
             If BCSPort Is Nothing Then BCSPort = New MeldeBex.STDComm
-            ' STDComm keeps its settings in module fields, which MeldeBexTests leave with a bad flow control.
-            BCSPort.Flow = IO.Ports.Handshake.None
             PortPr.Protocol = 0 : PortPr.Port = "COM1" : PortPr.Speed = "9600" : PortPr.Parity = "2"
             PortPr.Databit = "7" : PortPr.Stopbit = "1" : PortPr.TimeOut = 500 : PortPr.Retry = "3" : PortPr.SendAdr = "0"
             Comchk.LoadComSet()
