@@ -214,7 +214,7 @@ Partial Public Class Graph
             If ComboBox1.SelectedIndex = 0 Then
                 ' With ComboBox3 at 0, ComboBox4 at 24 and Width 480, x = 240 gives 240 * 1440 /
                 ' 480 = 720 minutes, shown as 12 and 0.
-                nowtime = ((CDbl(a) * ((CDbl(ComboBox4.Text) - CDbl(ComboBox3.Text)) * 60)) - (CDbl(ComboBox3.Text) * 60)) / PictureBox1.Width
+                nowtime = (CDbl(a) * ((CDbl(ComboBox4.Text) - CDbl(ComboBox3.Text)) * 60)) / PictureBox1.Width
                 ' \ rounds nowtime to a whole number before dividing.
                 hour = nowtime \ 60 + CDbl(ComboBox3.Text)
                 min = nowtime Mod 60
@@ -340,7 +340,7 @@ Partial Public Class Graph
     '//tick発生
     '//
     '//////////////////////////////////////////////////
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+    Friend Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         ' Runs only on a tick whose clock reads exactly 00:00:00.
         If Now.Hour = 0 And Now.Minute = 0 And Now.Second = 0 Then
             If ComboBox1.SelectedIndex = 0 Then
@@ -374,7 +374,7 @@ Partial Public Class Graph
             makedata()
             mydata = vbNullString
             For j As Integer = 0 To Graph_number
-                txtlog = txtlog + "," + CStr(j * 10)
+                txtlog = txtlog + "," + Logging_data(j)
                 ' mydata only tests whether any channel has data; WriteDT is skipped when every
                 ' channel is empty.
                 mydata = mydata + Graph_data(j)

@@ -369,7 +369,7 @@ L0:
             ' These are only seed values. Channels that count no samples are reset to 0 and
             ' blanked at the end.
             Min(i) = 10000000
-            Max(i) = 0
+            Max(i) = -10000000
             Average(i) = 0
             G_count(i) = 0
             graph_sum(i) = 0

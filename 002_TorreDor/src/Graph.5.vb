@@ -661,14 +661,15 @@ Partial Public Class Graph
                 End Using
 
                 ' The page handler is attached only after the dialog was accepted, just before the
-                ' preview renders.
+                ' preview renders; it counts copies from the first.
+                _copyNumber = 1
                 AddHandler doc.PrintPage, AddressOf Me.doc_PrintPage
 
                 'プレビュー
                 Using ppdia As New PrintPreviewDialog
                     ppdia.Document = doc
                     ppdia.StartPosition = FormStartPosition.CenterScreen
-                    ppdia.Size = New Size(40, 60)   ' Previewdialogのサイズを設定
+                    ppdia.Size = New Size(1024, 768)   ' Previewdialogのサイズを設定
                     ppdia.ShowIcon = False
                     ppdia.ShowDialog(Me)
                 End Using

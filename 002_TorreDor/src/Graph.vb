@@ -263,8 +263,8 @@ Partial Public Class Graph
         '#53
         For i = 0 To Graph_display
             fmt = arrTen(Graph_syousuten(i))
-            ' Bit i of ptSelect. With ptSelect = 5, row 2 gets 4 and row 1 gets 0.
-            DataGridView1(0, i).Value = ptSelect And (2 ^ i)
+            ' Bit i of ptSelect as the check mark: ptSelect = 5 checks rows 0 and 2.
+            DataGridView1(0, i).Value = (ptSelect And (2 ^ i)) <> 0
             DataGridView1(0, i).Style.BackColor = ColorTranslator.FromWin32(Graph_Colour(i))
             DataGridView1(1, i).Style.BackColor = ColorTranslator.FromWin32(Graph_Colour(i))
             DataGridView1(2, i).Value = Graph_name(i)
@@ -443,7 +443,7 @@ Partial Public Class Graph
 
         For i = 0 To Graph_display
             fmt = arrTen(Graph_syousuten(i))
-            DataGridView1(0, i).Value = ptSelect And (2 ^ i)
+            DataGridView1(0, i).Value = (ptSelect And (2 ^ i)) <> 0
             DataGridView1(0, i).Style.BackColor = ColorTranslator.FromWin32(Graph_Colour(i))
             DataGridView1(1, i).Style.BackColor = ColorTranslator.FromWin32(Graph_Colour(i))
             DataGridView1(2, i).Value = Graph_name(i)

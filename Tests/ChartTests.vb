@@ -1,0 +1,80 @@
+Imports System.IO
+Imports System.Text
+Imports TorreDor
+
+' Runs the chart window's logging, day-file reading and settings file through Graph's own
+' routines; needs TorreDor's resources and a display (xvfb). Paths are built as Graph builds them,
+' from the folder TorreDor runs from (My.Application.Info.DirectoryPath there).
+Public Class ChartTests
+    Private ReadOnly ShiftJis As Encoding = Encoding.GetEncoding("Shift-JIS")
+    Private ReadOnly ProgramFolder As String = Path.GetDirectoryName(GetType(Graph).Assembly.Location)
+
+    Private Function DayFile(ByVal day As Date) As String
+        Directory.CreateDirectory(Path.Combine(ProgramFolder, "Logging"))
+        Return ProgramFolder & "\Logging\" & day.Year & "_" & day.Month & "_" & day.Day & ".csv"
+    End Function
+
+    <Fact>
+    Public Sub LoggingTickWritesARowOfTheMonitorValues()
+        Graph_number = 5
+        Logging_tani_strs = New String(5) {}
+        graphopened = True
+        Dim logFile As String = DayFile(Now)
+        Logging_data = New String() {"612", "600", "45.5", "0.0", "3.2", "0.0"}
+        Using g As New Graph
+            ' As traceon: channel options and names, then the count from which logtime runs.
+            g.Graph_update()
+            logtime = 2
+            TimeCount = CStr(Now.Second - 2)
+            g.Timer1_Tick(Nothing, EventArgs.Empty)
+        End Using
+        Dim rows = File.ReadAllLines(logFile, ShiftJis)
+        Assert.Matches("^'\d\d:\d\d:\d\d,612,600,45\.5,0\.0,3\.2,0\.0$", rows(rows.Length - 1))
+    End Sub
+
+    <Fact>
+    Public Sub ReadDTTurnsADayFileIntoSecondsAndValues()
+        Graph_number = 5
+        For i = 0 To 5
+            Chart_option(i) = True
+        Next
+        Graph_range_max(2) = "100"
+        File.WriteAllLines(DayFile(Today), {"ロギングデータ,,,,,,", "時 間,PV,SV,MV1,MV2,CT1,CT2",
+                                            "'01:02:03,250,300,----U,0.0,1.5,0.0",
+                                            "'13:00:30,260,300,40.0,0.0,1.6,0.0"}, ShiftJis)
+        Using g As New Graph
+            g.ReadDT()
+        End Using
+        ' Rows 0 and 1 are the headers; the times become seconds since midnight.
+        Assert.Equal(3, iLine(0))
+        Assert.Equal("3723", databf(0, 0, 2))
+        Assert.Equal("250", databf(0, 1, 2))
+        Assert.Equal("100", databf(0, 3, 2))
+        Assert.Equal("46830", databf(0, 0, 3))
+        Assert.Equal("1.6", databf(0, 5, 3))
+    End Sub
+
+    <Fact>
+    Public Sub SaveChartDTWritesTheSettingsWhereStartUpReadsThem()
+        Graph_number = 5
+        For i = 0 To 5
+            Chart_option(i) = i < 3
+            Graph_Colour(i) = CStr(100 + i)
+        Next
+        ptSelect = 5 : wide = 3 : ChartToubun = "4" : display = 1 : logtime = 10 : inputtype_graph = 7
+        Graph_SL(0) = "-200" : Graph_SL(1) = "-200" : Graph_SL(2) = "0"
+        Graph_SH(0) = "1200" : Graph_SH(1) = "1200" : Graph_SH(2) = "100"
+        Logging_SL(3) = "0" : Logging_SL(4) = "0" : Logging_SL(5) = "0"
+        Logging_SH(3) = "100" : Logging_SH(4) = "20" : Logging_SH(5) = "20"
+        ' Trace.dat ships beside the program.
+        If Not File.Exists(Path.Combine(ProgramFolder, "Trace.dat")) Then File.WriteAllText(Path.Combine(ProgramFolder, "Trace.dat"), "")
+        Using g As New Graph
+            g.SaveChartDT()
+        End Using
+        ' Read back as Sub Main reads it: line breaks and commas both separate the fields.
+        Dim fields = File.ReadAllText(ProgramFolder & "\Trace.dat", ShiftJis).Replace(vbCrLf, ",").Split(","c)
+        Assert.Equal({"5", "3", "4", "1", "10", "100", "101", "102", "103", "104", "105",
+                      "-200", "-200", "0", "0", "0", "0", "1200", "1200", "100", "100", "20", "20", "7"},
+                     fields.Take(24).ToArray())
+    End Sub
+End Class
