@@ -179,7 +179,7 @@ Partial Public Class MainDisp
           'オフライン時にポートを切る 2016.10.02
           If Comchk.ComHandleChk() Then
               BCSPort.PortClose()
-              ComStat = ComStat And &HFFFDS
+              ComStat = ComStat And &HFFFES
           End If
           offline_flg = False
           ' Unlike offline_func, this handler also sets CommState to DOCONF.
@@ -237,7 +237,7 @@ Partial Public Class MainDisp
           'オフライン時にポートを切る 2016.10.02
           If Comchk.ComHandleChk() Then
               BCSPort.PortClose()
-              ComStat = ComStat And &HFFFDS
+              ComStat = ComStat And &HFFFES
           End If
 
       End If
@@ -355,7 +355,7 @@ Partial Public Class MainDisp
       offline_flg = True
       If Comchk.ComHandleChk() Then
           BCSPort.PortClose()
-          ComStat = ComStat And &HFFFDS
+          ComStat = ComStat And &HFFFES
       End If
       offline_flg = False
       '2017.07.28 -----------------------------------------------------------------------------
