@@ -326,12 +326,13 @@ Partial Module Header
                                 result = MsgBox(My.Resources.msgbox075, 36 Or MsgBoxStyle.Critical, My.Resources.msg000)
                                 If (result = 6) Then
                                     MainDisp.Enabled = False
+                                    comsetend = False : gooutcheckcom_flg = False
                                     SubDisp_Com.Show()
                                     SubDisp_Com.Select()
                                     SubDisp_Com.Refresh()
                                     ' This waits for SubDisp_Com to set comsetend. When
-                                    ' gooutcheckcom_flg is set, CommState stays DOSPEED, so the
-                                    ' questions are asked again on the next pass.
+                                    ' gooutcheckcom_flg is set, the dialog was closed without OK
+                                    ' and has already set CommState to DOINIT.
                                     Do
                                         Application.DoEvents()
                                     Loop Until comsetend = True

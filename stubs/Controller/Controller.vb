@@ -40,9 +40,13 @@ Module Controller
             Console.WriteLine("ready " & args(0))
             Dim got As New List(Of Byte)
             Dim buf(255) As Byte
+            Dim last = Date.Now
             Do
                 Dim n = port.Read(buf, 0, buf.Length)
                 If n <= 0 Then Exit Do
+                ' RTU frames are told apart by silence: bytes left before a pause are dropped.
+                If Protocol = 3 AndAlso (Date.Now - last).TotalMilliseconds > 20 Then got.Clear()
+                last = Date.Now
                 got.AddRange(buf.Take(n))
                 Dim frame As Byte() = NextFrame(got)
                 Do While frame IsNot Nothing
