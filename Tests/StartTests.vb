@@ -95,9 +95,11 @@ Public Class StartTests
         For Each name In {"Trace.dat", "DadrBCS.dat"}
             Dim dir = ProgramCopy()
             File.Delete(Path.Combine(dir, name))
+            ' Main windows already shown by in-process tests don't count.
+            Dim mainWindows = Xdotool("search --onlyvisible --name ""^Temperature controller console$""")
             Run(dir, "", Sub(p)
                              Assert.True(Shown("OK"))
-                             Assert.False(Visible("Temperature controller console"))
+                             Assert.Equal(mainWindows, Xdotool("search --onlyvisible --name ""^Temperature controller console$"""))
                              Xdotool("key Return")
                              Assert.True(p.WaitForExit(20000))
                          End Sub)
