@@ -2412,13 +2412,13 @@ Public Class Comcheck
         End With
         If Comchk.ComportChk1() AndAlso BCSPort.PortOpen Then                ' 既にポートオープンを回避
             BCSPort.PortClose()
-            ComStat = ComStat And Not 2
+            ComStat = ComStat And Not 1
         End If
         MainDisp.traceoff()     'トレースボタン
         MonStat = MonStat And Not 8
         MonStat = MonStat Or 1024
 
-        MsgBox(My.Resources.msgbox029, MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question, My.Resources.msg000)
+        MsgBox(My.Resources.msgbox029, MsgBoxStyle.Critical + MsgBoxStyle.Question, My.Resources.msg000)
 
     End Sub
 

@@ -772,7 +772,7 @@ Partial Module Header
                                         MainDisp.ToolStripStateMsg.BackColor = Color.Transparent
                                         If Comchk.ComHandleChk() = True Then
                                             BCSPort.PortClose()
-                                            ComStat = ComStat And (Not &H2)
+                                            ComStat = ComStat And (Not &H1)
                                         End If
                                         MonStat2 = (MonStat2 And (Not &H1))
 
@@ -792,7 +792,7 @@ Partial Module Header
                                     download_flag = False
                                     If Comchk.ComHandleChk() = True Then
                                         BCSPort.PortClose()
-                                        ComStat = ComStat And (Not &H2)
+                                        ComStat = ComStat And (Not &H1)
                                     End If
                                     MonStat2 = (MonStat2 And (Not &H1))
 
@@ -895,7 +895,7 @@ Partial Module Header
                                 Application.UseWaitCursor = False
                                 If Comchk.ComHandleChk() = True Then
                                     BCSPort.PortClose()
-                                    ComStat = ComStat And (Not &H2)
+                                    ComStat = ComStat And (Not &H1)
                                 End If
                             Else
                                 MonStat = (MonStat Or &H10)

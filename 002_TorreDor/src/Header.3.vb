@@ -22,10 +22,9 @@ Partial Module Header
         ' skips the remaining steps.
         Try
             ' RS232Cÿí[
-            If (ComStat And 2) <> 0 Then
+            If (ComStat And 1) <> 0 Then
                 BCSPort.PortClose()
             End If
-            BCSPort = Nothing
 
             ' offline_flg is True only while ComHandleChk runs.
             offline_flg = True
@@ -33,6 +32,7 @@ Partial Module Header
                 BCSPort.PortClose()
             End If
             offline_flg = False
+            BCSPort = Nothing
 
             ' àÍóóâÊñ ópÉJÉXÉ^ÉÄÉRÉìÉgÉçÅ[Éââï˙
             My.Forms.MainDisp.UctRemove()

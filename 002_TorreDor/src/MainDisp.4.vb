@@ -223,10 +223,10 @@ Partial Public Class MainDisp
         Dim lsmsg As String
         Beep()
         lsmsg = MsgBox(My.Resources.msgbox003, MsgBoxStyle.Question Or MsgBoxStyle.YesNo, My.Resources.msgbox004)
-        ' End stops the whole application at once rather than only this form; No cancels the
-        ' close.
+        ' Monitor_end closes the port and stops the whole application rather than only this form;
+        ' No cancels the close.
         If lsmsg = vbYes Then
-            End
+            Monitor_end()
         Else
             e.Cancel = True
         End If

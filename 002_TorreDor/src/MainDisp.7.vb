@@ -178,7 +178,7 @@ Partial Public Class MainDisp
           'オフライン時にポートを切る 2016.10.02
           If Comchk.ComHandleChk() Then
               BCSPort.PortClose()
-              ComStat = ComStat And &HFFFDS
+              ComStat = ComStat And &HFFFES
           End If
           offline_flg = False
           ' Unlike offline_func, this handler also sets CommState to DOCONF.
@@ -236,7 +236,7 @@ Partial Public Class MainDisp
           'オフライン時にポートを切る 2016.10.02
           If Comchk.ComHandleChk() Then
               BCSPort.PortClose()
-              ComStat = ComStat And &HFFFDS
+              ComStat = ComStat And &HFFFES
           End If
 
       End If
@@ -354,7 +354,7 @@ Partial Public Class MainDisp
       offline_flg = True
       If Comchk.ComHandleChk() Then
           BCSPort.PortClose()
-          ComStat = ComStat And &HFFFDS
+          ComStat = ComStat And &HFFFES
       End If
       offline_flg = False
       '2017.07.28 -----------------------------------------------------------------------------

@@ -126,11 +126,15 @@ Partial Public Class MainDisp
     End Sub
     ''' <summary>
     ''' What the window needs once it is shown: the communication-state banner and the communication
-    ''' information panel start hidden; DOC5CHK and cominfo_but show them when they are wanted.
+    ''' information panel start hidden; DOC5CHK and cominfo_but show them when they are wanted. The
+    ''' SV, control-mode and MV boxes open their setters (SVset, progset, MVset) when clicked.
     ''' </summary>
     Private Sub MainDisp_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         GrBox_ComState.Visible = False
         comgrb.Visible = False
+        AddHandler svtxb.Click, AddressOf SVset
+        AddHandler proglbl.Click, AddressOf progset
+        AddHandler mv1txb.Click, AddressOf MVset
     End Sub
 
     ''' <summary>

@@ -6,8 +6,9 @@
 ' 3 Modbus RTU. The address defaults to the program's: 0 for the own format, 1 for the others.
 ' The table starts from DadrBCS.dat's defaults (column 2 address in hex, column 7 default) and the
 ' product code 1736 at 0000. Reads return what is stored, writes store, and data "1234" written to
-' item 140's address restores the defaults. Lines "SET addr value" (address in hex, value in
-' decimal) written to the commands file change a register while it runs; the file is then deleted.
+' item 140's address restores the defaults; run, hold, output-off, manual and AT commands also show
+' in the status words (ShowState). Lines "SET addr value" (address in hex, value in decimal) written
+' to the commands file change a register while it runs; the file is then deleted.
 Imports System.IO
 Imports System.Text
 
@@ -124,8 +125,21 @@ Module Controller
         If Not Table.ContainsKey(address) Then Return False
         Table(address) = value
         If address = ResetAddress AndAlso value = &H1234 Then LoadDefaults()
+        Select Case address
+            Case &HE3 : ShowState(&H10E, &H5000, Choose(value + 1, 0, &H1000, &H5000))
+            Case &H47 : ShowState(&H10E, &H200, If(value = 1, &H200, 0))
+            Case &HE2 : ShowState(&H10E, &H400, If(value = 1, &H400, 0))
+            Case &HE6 : ShowState(&H10D, &H600, Choose(value + 1, 0, &H200, &H600))
+        End Select
         Return True
     End Function
+
+    ' As a controller does, a command written shows in its status words (items 131 STATUS at 010D,
+    ' 132 STATUS2 at 010E): item 119 (00E3) 0 stop, 1 run, 2 hold; item 45 (0047) output off;
+    ' item 139 (00E2) manual; item 33 (00E6) 1 AT, 2 AT-S running. Other values leave them.
+    Private Sub ShowState(register As Integer, mask As Integer, bits As Object)
+        If bits IsNot Nothing AndAlso Table.ContainsKey(register) Then Table(register) = (Table(register) And Not mask) Or CInt(bits)
+    End Sub
 
     Private Function IsHex(text As String) As Boolean
         Return text.Length > 0 AndAlso text.All(Function(c) Uri.IsHexDigit(c))
