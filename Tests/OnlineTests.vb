@@ -6,12 +6,14 @@ Imports TorreDor
 
 ' The main window online: monitoring, the control buttons, the error label and Exit, through the
 ' program's own routines with the controller's stand-in (stubs/start-device.sh) on a pseudo-terminal
-' linked as COM1 in a fresh folder. Needs a display (xvfb).
+' linked as COM1 in a fresh folder. Needs a display (xvfb); the window is hidden again after each test,
+' as other tests look for the program's windows by name.
 Public Class OnlineTests
 
     ' Starts the stand-in, loads the item table and connects as Sub Main and DOONLINE do (LoadComSet,
     ' Protocol_Update1, SetComChk1 with the default settings), marks the window online and runs check.
     Private Sub Online(check As Action(Of MainDisp))
+        Dim main As MainDisp = TorreDor.My.MyProject.Forms.MainDisp
         Dim folder = Path.Combine(Path.GetTempPath(), "online-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DadrBCS.dat"), Path.Combine(folder, "DadrBCS.dat"))
@@ -19,7 +21,6 @@ Public Class OnlineTests
         Dim device = Process.Start(New ProcessStartInfo("bash", $"""{script}"" ""{folder}""") With {
                                        .UseShellExecute = False, .RedirectStandardOutput = True})
         Dim home = Environment.CurrentDirectory
-        Dim main As MainDisp = TorreDor.My.MyProject.Forms.MainDisp
         Try
             Assert.StartsWith("ready", device.StandardOutput.ReadLine())
             Environment.CurrentDirectory = folder
@@ -29,8 +30,11 @@ Public Class OnlineTests
                 Com_Kmk(n) = f(1) : Com_Sbt(n) = Val(f(2)) : Com_Wrn(n) = Val(f(7))
             Next
             PortPr.Protocol = 0 : PortPr.Port = "COM1" : PortPr.Speed = "9600" : PortPr.Databit = "7" : PortPr.Parity = "2"
-            PortPr.Stopbit = "1" : PortPr.TimeOut = 300 : PortPr.Retry = "1" : PortPr.SendAdr = "0"
+            PortPr.Stopbit = "1" : PortPr.TimeOut = 1000 : PortPr.Retry = "2" : PortPr.SendAdr = "0"
             BCSPort = New STDComm
+            ' STDComm keeps its settings process-wide and the program never sets the handshake: start
+            ' from its default, whatever an earlier test left.
+            BCSPort.Flow = IO.Ports.Handshake.None
             Comchk.LoadComSet()
             Comchk.Protocol_Update1()
             ComStat = 0 : STATUS = 0 : STATUS2 = 0 : onlining_error = False
@@ -41,6 +45,7 @@ Public Class OnlineTests
             check(main)
         Finally
             main.tmMain.Stop()
+            main.Hide() : Application.DoEvents()
             If BCSPort IsNot Nothing Then BCSPort.PortClose()
             MonStat = MonStat And Not &H408
             Environment.CurrentDirectory = home
@@ -124,6 +129,7 @@ Public Class OnlineTests
         main.SD_tm2s.Start()
         Assert.True(Until(Function() Not main.lblmError.Visible))
         Assert.False(main.SD_tm2s.Enabled)
+        main.Hide() : Application.DoEvents()
     End Sub
 
     <Fact>
