@@ -60,6 +60,7 @@ Public Class MeldeBexTests
         ' MEWTOCOL: '%' adr '$' RD data cs CR, bytes swapped by word
         comm.SelectProtocol = 1
         Assert.Equal("34127856", comm.GetNData("%01$RD12345678" & "AB" & vbCr, 0))
+        Assert.Equal("7856", comm.GetNData("%01$RD12345678" & "AB" & vbCr, 2))
         Assert.Equal(2, comm.isDataNum("%01$RD12345678" & "AB" & vbCr))
     End Sub
 End Class

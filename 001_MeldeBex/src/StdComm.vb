@@ -1264,12 +1264,12 @@ Theend:
                         StrRet = StrNext
                     Else
                         bytes = 4 'データ単位バイト数
-                        RecvByte = Len(StrRecv)
+                        RecvByte = Len(ProgCommand)
                         RecvPos = (n - 1) * bytes
                         If (RecvPos + bytes) <= RecvByte Then
-                            StrNext = Mid$(StrRecv, RecvPos + 1, bytes)
+                            StrNext = Mid$(ProgCommand, RecvPos + 1, bytes)
                             '読込の時はエンディアン変換
-                            StrRet = Mid$(StrRecv, 3, 2) & Mid$(StrRecv, 1, 2)
+                            StrRet = Mid$(StrNext, 3, 2) & Mid$(StrNext, 1, 2)
                         End If
                     End If
                 End If
