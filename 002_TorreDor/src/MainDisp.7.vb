@@ -379,7 +379,7 @@ Partial Public Class MainDisp
   End Sub
 
   'ダウンロードする作業
-  Private Sub DownloadDToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DownloadDToolStripMenuItem.Click
+  Private Sub DownloadDToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DownloadDToolStripMenuItem.Click, ToolStripdownload.Click
       download()
   End Sub
   Private Sub download()
@@ -471,7 +471,7 @@ Partial Public Class MainDisp
 
   End Sub
   'アップロードする作業
-  Private Sub UploadUToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UploadUToolStripMenuItem.Click
+  Private Sub UploadUToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UploadUToolStripMenuItem.Click, ToolStripupload.Click
       upload()
   End Sub
   Private Sub upload()
@@ -514,10 +514,10 @@ Partial Public Class MainDisp
   Private Sub BtnComState_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
       MonStat = MonStat Or &H40S
   End Sub
-  Private Sub FileSaveSToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileSaveSToolStripMenuItem.Click
+  Private Sub FileSaveSToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileSaveSToolStripMenuItem.Click, ToolStripfilesave.Click
       filesave()
   End Sub
-  Private Sub FileLoadLToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileLoadLToolStripMenuItem.Click
+  Private Sub FileLoadLToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FileLoadLToolStripMenuItem.Click, ToolStripfileload.Click
       fileload()
   End Sub
   Private Sub fileload()
