@@ -18,7 +18,11 @@ Public Class StartTests
 
     ' Runs the program in dir with its own home (Mono keeps the registry there), ends it and
     ' removes dir afterwards.
+    ' Windows already shown when the program starts (forms of in-process tests) don't count.
+    Private Shared before As String()
+
     Private Shared Sub Run(dir As String, args As String, check As Action(Of Process))
+        before = Windows("")
         Dim info As New ProcessStartInfo("mono", "TorreDor.exe " & args) With {.WorkingDirectory = dir, .UseShellExecute = False}
         info.EnvironmentVariables("MONO_IOMAP") = "all"
         info.EnvironmentVariables("HOME") = dir
@@ -40,8 +44,12 @@ Public Class StartTests
         End Using
     End Function
 
+    Private Shared Function Windows(name As String) As String()
+        Return Xdotool("search --onlyvisible --name """ & name & """").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+    End Function
+
     Private Shared Function Visible(text As String) As Boolean
-        Return Xdotool("search --onlyvisible --name ""^" & text & "$""") <> ""
+        Return Windows("^" & text & "$").Except(before).Any()
     End Function
 
     ' Waits up to 30 s for a control showing text; then answers with keys, if any.
@@ -95,11 +103,9 @@ Public Class StartTests
         For Each name In {"Trace.dat", "DadrBCS.dat"}
             Dim dir = ProgramCopy()
             File.Delete(Path.Combine(dir, name))
-            ' Main windows already shown by in-process tests don't count.
-            Dim mainWindows = Xdotool("search --onlyvisible --name ""^Temperature controller console$""")
             Run(dir, "", Sub(p)
                              Assert.True(Shown("OK"))
-                             Assert.Equal(mainWindows, Xdotool("search --onlyvisible --name ""^Temperature controller console$"""))
+                             Assert.False(Visible("Temperature controller console"))
                              Xdotool("key Return")
                              Assert.True(p.WaitForExit(20000))
                          End Sub)
