@@ -7,14 +7,6 @@ Imports System.Threading
 ' test's display; xdotool finds its windows by their text.
 Public Class ConnectTests
 
-    Private Shared Function Xdotool(args As String) As String
-        Using p = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Dim out = p.StandardOutput.ReadToEnd()
-            p.WaitForExit()
-            Return out.Trim()
-        End Using
-    End Function
-
     ' Waits up to the given seconds for a window showing text.
     Private Shared Function Shown(text As String, Optional seconds As Integer = 30) As Boolean
         For i = 0 To seconds * 2
@@ -27,29 +19,18 @@ Public Class ConnectTests
     ' Starts the stand-in with the product code and SV (item 1) given, then the program, in a
     ' fresh copy of the program folder with its own home (Mono keeps the registry there).
     Private Shared Sub WithController(productCode As Integer, check As Action)
-        Dim dir = Path.Combine(Path.GetTempPath(), "connect-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(dir)
-        For Each f In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory)
-            File.Copy(f, Path.Combine(dir, Path.GetFileName(f)))
-        Next
+        Dim dir = ProgramCopy()
         File.WriteAllLines(Path.Combine(dir, "device-commands.txt"), {"SET 0000 " & productCode, "SET 0001 123"})
-        Dim stubs = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs"))
-        Dim device = Process.Start(New ProcessStartInfo("bash", $"""{stubs}/start-device.sh"" ""{dir}""") With {
-                                       .UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim device = Process.Start(DeviceStartInfo(dir))
         Dim program As Process = Nothing
         Try
             Assert.StartsWith("ready", device.StandardOutput.ReadLine())
-            Dim info As New ProcessStartInfo("mono", "TorreDor.exe") With {.WorkingDirectory = dir, .UseShellExecute = False}
-            info.EnvironmentVariables("MONO_IOMAP") = "all"
-            info.EnvironmentVariables("HOME") = dir
-            info.EnvironmentVariables("LD_PRELOAD") = stubs & "/bin/ptyserial.so"
-            program = Process.Start(info)
+            program = StartProgram(dir)
             check()
         Finally
             If program IsNot Nothing AndAlso Not program.HasExited Then program.Kill()
             program?.WaitForExit()
-            Process.Start("kill", "-TERM " & device.Id).WaitForExit()
-            device.WaitForExit(5000)
+            StopDevice(device)
             Directory.Delete(dir, True)
         End Try
     End Sub

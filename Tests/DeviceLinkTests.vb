@@ -12,9 +12,7 @@ Public Class DeviceLinkTests
         Directory.CreateDirectory(folder)
         File.WriteAllLines(Path.Combine(folder, "DadrBCS.dat"),
                            {"0,0000,0,0,0,32767,1736,72,0", "1,0001,18,1,0,9999,5,75,0", "2,0002,18,1,0,9999,-1,73,0"})
-        Dim script = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/start-device.sh"))
-        Dim device = Process.Start(New ProcessStartInfo("bash", $"""{script}"" ""{folder}"" --protocol {protocol} {options}") With {
-                                       .UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim device = Process.Start(DeviceStartInfo(folder, $"--protocol {protocol} {options}"))
         Dim home = Environment.CurrentDirectory
         Dim comm As New STDComm
         Try
@@ -28,8 +26,7 @@ Public Class DeviceLinkTests
         Finally
             comm.PortClose()
             Environment.CurrentDirectory = home
-            Process.Start("kill", "-TERM " & device.Id).WaitForExit()
-            device.WaitForExit(5000)
+            StopDevice(device)
             Directory.Delete(folder, True)
         End Try
     End Sub

@@ -17,9 +17,7 @@ Public Class OnlineTests
         Dim folder = Path.Combine(Path.GetTempPath(), "online-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DadrBCS.dat"), Path.Combine(folder, "DadrBCS.dat"))
-        Dim script = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/start-device.sh"))
-        Dim device = Process.Start(New ProcessStartInfo("bash", $"""{script}"" ""{folder}""") With {
-                                       .UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim device = Process.Start(DeviceStartInfo(folder))
         Dim home = Environment.CurrentDirectory
         Try
             Assert.StartsWith("ready", device.StandardOutput.ReadLine())
@@ -49,8 +47,7 @@ Public Class OnlineTests
             If BCSPort IsNot Nothing Then BCSPort.PortClose()
             MonStat = MonStat And Not &H408
             Environment.CurrentDirectory = home
-            Process.Start("kill", "-TERM " & device.Id).WaitForExit()
-            device.WaitForExit(5000)
+            StopDevice(device)
             Directory.Delete(folder, True)
         End Try
     End Sub
@@ -136,16 +133,8 @@ Public Class OnlineTests
     Public Sub ExitAsksAndEndsTheProgram()
         ' From a copy of the program folder with its own home (Mono keeps the registry there), started
         ' without a device; its start-up notices are answered until the main window is left alone.
-        Dim dir = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-        Directory.CreateDirectory(dir)
-        For Each f In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory)
-            If Not Path.GetFileName(f).StartsWith("COM") Then File.Copy(f, Path.Combine(dir, Path.GetFileName(f)))
-        Next
-        Dim info As New ProcessStartInfo("mono", "TorreDor.exe") With {.WorkingDirectory = dir, .UseShellExecute = False}
-        info.EnvironmentVariables("MONO_IOMAP") = "all"
-        info.EnvironmentVariables("HOME") = dir
-        info.EnvironmentVariables("FONTCONFIG_FILE") = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/Mono/fonts.conf"))
-        Dim p = Process.Start(info)
+        Dim dir = ProgramCopy()
+        Dim p = StartProgram(dir)
         Try
             Dim quiet = 0
             Assert.True(Until(Function()
@@ -171,13 +160,5 @@ Public Class OnlineTests
         If w.Length = 0 Then Return False
         If click Then Xdotool($"mousemove --window {w(0)} {x} {y} click 1")
         Return True
-    End Function
-
-    Private Shared Function Xdotool(args As String) As String
-        Using p = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Dim out = p.StandardOutput.ReadToEnd()
-            p.WaitForExit()
-            Return out.Trim()
-        End Using
     End Function
 End Class

@@ -7,26 +7,14 @@ Imports TorreDor
 ' with xdotool: Mono names each shown control's X window after its text.
 Public Class StartTests
 
-    Private Shared Function ProgramCopy() As String
-        Dim dir = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-        Directory.CreateDirectory(dir)
-        For Each f In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory)
-            File.Copy(f, Path.Combine(dir, Path.GetFileName(f)))
-        Next
-        Return dir
-    End Function
-
-    ' Runs the program in dir with its own home (Mono keeps the registry there), ends it and
-    ' removes dir afterwards.
     ' Windows already shown when the program starts (forms of in-process tests) don't count.
     Private Shared before As String()
 
+    ' Runs the program in dir with its own home (Mono keeps the registry there), ends it and
+    ' removes dir afterwards.
     Private Shared Sub Run(dir As String, args As String, check As Action(Of Process))
         before = Windows("")
-        Dim info As New ProcessStartInfo("mono", "TorreDor.exe " & args) With {.WorkingDirectory = dir, .UseShellExecute = False}
-        info.EnvironmentVariables("MONO_IOMAP") = "all"
-        info.EnvironmentVariables("HOME") = dir
-        Dim p = Process.Start(info)
+        Dim p = StartProgram(dir, args)
         Try
             check(p)
         Finally
@@ -35,14 +23,6 @@ Public Class StartTests
             Directory.Delete(dir, True)
         End Try
     End Sub
-
-    Private Shared Function Xdotool(args As String) As String
-        Using p = Process.Start(New ProcessStartInfo("xdotool", args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-            Dim out = p.StandardOutput.ReadToEnd()
-            p.WaitForExit()
-            Return out.Trim()
-        End Using
-    End Function
 
     Private Shared Function Windows(name As String) As String()
         Return Xdotool("search --onlyvisible --name """ & name & """").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)

@@ -18,9 +18,7 @@ Public Class TransferTests
             Com_Kmk(n) = rows(n).Split(","c)(1)
             Com_Wrn(n) = CShort(rows(n).Split(","c)(7))
         Next
-        Dim script = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs/start-device.sh"))
-        Dim device = New Process With {.StartInfo = New ProcessStartInfo("bash", $"""{script}"" ""{folder}""") With {
-                                       .UseShellExecute = False, .RedirectStandardOutput = True}}
+        Dim device = New Process With {.StartInfo = DeviceStartInfo(folder)}
         Dim lines As New List(Of String)
         AddHandler device.OutputDataReceived, Sub(s, e)
                                                   SyncLock lines
@@ -57,8 +55,7 @@ Public Class TransferTests
             BCSPort.PortClose()
             ComStat = ComStat And Not 1
             Environment.CurrentDirectory = home
-            Process.Start("kill", "-TERM " & device.Id).WaitForExit()
-            device.WaitForExit(5000)
+            StopDevice(device)
             Directory.Delete(folder, True)
         End Try
     End Sub
