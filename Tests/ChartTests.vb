@@ -77,4 +77,24 @@ Public Class ChartTests
                       "-200", "-200", "0", "0", "0", "0", "1200", "1200", "100", "100", "20", "20", "7"},
                      fields.Take(24).ToArray())
     End Sub
+
+    <Fact>
+    Public Sub ReopenedRangeViewCountsTheDaysFromTheDates()
+        ' 14-15 December, the end picker's time a moment before the start's, as both start at
+        ' the time they are created: two days, so the chart keeps the 15th's strip and label.
+        Graph_number = 5 : Logging_tani_strs = New String(5) {} : ChartToubun = "4"
+        For i = 0 To 5
+            Logging_SL(i) = "0" : Logging_SH(i) = "100"
+        Next
+        If Not File.Exists(Path.Combine(ProgramFolder, "Trace.dat")) Then File.WriteAllText(Path.Combine(ProgramFolder, "Trace.dat"), "")
+        timemode = True : graphopen_first = True : graphopened = True
+        oldtime2 = New Date(2026, 12, 14, 10, 0, 0, 500)
+        oldtime3 = New Date(2026, 12, 15, 10, 0, 0, 0)
+        Using g As New Graph
+            g.Show()
+            g.Close()
+        End Using
+        timemode = False : graphopen_first = False
+        Assert.Equal("1", nichikan)
+    End Sub
 End Class

@@ -98,10 +98,18 @@ Public Class MenuTests
     Public Sub ExportWritesEveryItemRow()
         Dim file As String = IO.Path.GetTempFileName()
         Using f As New MainDisp
+            f.BCSText(32).Text = "EV1 OFF, EV2 ""OFF"","
             f.ExportCsv(file)
-            Dim lines = IO.File.ReadAllLines(file, System.Text.Encoding.GetEncoding("Shift-JIS"))
-            Assert.Equal(AdrNo + 1, lines.Length)
-            Assert.Equal(f.BCSBut(32).Text & "," & f.BCSText(32).Text & "," & f.BCSLbl(32).Text, lines(32))
+            ' Read back as a CSV reader reads it: three fields a row, commas and quotes kept.
+            Dim rows As New List(Of String())
+            Using csv As New FileIO.TextFieldParser(file, System.Text.Encoding.GetEncoding("Shift-JIS")) With {.Delimiters = {","}}
+                While Not csv.EndOfData
+                    rows.Add(csv.ReadFields())
+                End While
+            End Using
+            Assert.Equal(AdrNo + 1, rows.Count)
+            Assert.All(rows, Sub(r) Assert.Equal(3, r.Length))
+            Assert.Equal({f.BCSBut(32).Text, "EV1 OFF, EV2 ""OFF"",", f.BCSLbl(32).Text}, rows(32))
         End Using
         IO.File.Delete(file)
     End Sub

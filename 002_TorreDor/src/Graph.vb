@@ -538,10 +538,11 @@ Partial Public Class Graph
         Dim startdt, enddt As DateTime
         Dim span As TimeSpan
 
-        startdt = DateTimePicker3.Value
-        enddt = DateTimePicker2.Value
-        ' DateTimePicker3 minus DateTimePicker2, with Days truncated. A gap of 5 days 6 hours
-        ' gives "5", and a reversed pair gives a negative count.
+        startdt = DateTimePicker3.Value.Date
+        enddt = DateTimePicker2.Value.Date
+        ' DateTimePicker3's date minus DateTimePicker2's, as the date-change handler counts, so
+        ' the pickers' times do not change it: 14th to 15th gives "1", a reversed pair a negative
+        ' count.
         span = startdt - enddt
         days = Convert.ToString(span.Days)
         nichikan = days

@@ -28,12 +28,13 @@ Partial Public Class MainDisp
 
     ''' <summary>
     ''' Writes every item row as shown, one line each: item name, value, unit (Shift-JIS, as the
-    ''' logging files).
+    ''' logging files), each in quotes with any quote inside doubled, as values may hold commas.
     ''' </summary>
     Friend Sub ExportCsv(ByVal Filename As String)
         Dim sw As New System.IO.StreamWriter(Filename, False, System.Text.Encoding.GetEncoding("Shift-JIS"))
+        Dim q = Function(s As String) """" & s.Replace("""", """""") & """"
         For x As Integer = 0 To AdrNo
-            sw.WriteLine(BCSBut(x).Text & "," & BCSText(x).Text & "," & BCSLbl(x).Text)
+            sw.WriteLine(q(BCSBut(x).Text) & "," & q(BCSText(x).Text) & "," & q(BCSLbl(x).Text))
         Next
         sw.Dispose()
     End Sub
