@@ -1,4 +1,5 @@
 Imports System.Drawing
+Imports System.Windows.Forms
 Imports TorreDor
 
 ' Runs the main window's own members; needs TorreDor's resources and a display (xvfb).
@@ -20,6 +21,24 @@ Public Class MainDispTests
         OPUSENew = 0
         MoziShow()
         Assert.False(BtnVisible(2))
+    End Sub
+
+    <Fact>
+    Public Sub RunStopTakesOutputOffsPlaceInProgramOperation()
+        Dim main As MainDisp = TorreDor.My.MyProject.Forms.MainDisp
+        main.Show()
+        Try
+            ' What a click at the place the two share reaches, in program operation and in fixed-value operation.
+            Dim place = main.outoffbut.Location + New Size(5, 5)
+            DataRD(101) = "2" : MoziShow()
+            Assert.Same(main.runbut, main.controlgrb.GetChildAtPoint(place, GetChildAtPointSkip.Invisible))
+            Assert.True(main.runtxb.Visible)
+            DataRD(101) = "0" : MoziShow()
+            Assert.Same(main.outoffbut, main.controlgrb.GetChildAtPoint(place, GetChildAtPointSkip.Invisible))
+            Assert.False(main.runtxb.Visible)
+        Finally
+            main.Hide() : Application.DoEvents()
+        End Try
     End Sub
 
     <Fact>

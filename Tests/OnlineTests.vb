@@ -98,6 +98,8 @@ Public Class OnlineTests
                    For Each c In {(main.runbut, 119, 1), (main.holdbut, 119, 2), (main.advbut, 118, 1),
                                   (main.autobut, 139, 1), (main.outoffbut, 45, 1), (main.atbut, 33, 1)}
                        MonStat = MonStat And Not &H400
+                       ' RUN/STOP is shown in program operation, Output OFF in fixed-value operation.
+                       DataRD(101) = If(c.Item1 Is main.outoffbut, "0", "2") : MoziShow()
                        c.Item1.PerformClick()
                        Assert.Equal(&H400, MonStat And &H400)
                        Assert.Equal({CStr(c.Item2), CStr(c.Item3)}, {CStr(OCK.Sdt.shtKmk), CStr(OCK.Sdt.shtData)})
@@ -115,6 +117,29 @@ Public Class OnlineTests
                    MonStat = MonStat And Not &H408
                    main.holdbut.PerformClick()
                    Assert.Equal(0, MonStat And &H400)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UploadsWhileTheMonitorRunsTakeTheDeviceValues()
+        Online(Sub(main)
+                   Dim device As String() = Nothing
+                   For i = 0 To 20
+                       SetRegisters($"SET 0001 {200 + i}")
+                       ' As the upload menu and DOREAD do: the read bit, the block reads, the copy.
+                       MonStat = MonStat Or &H10 : count_block = 0
+                       Comchk.alldataread_block()
+                       Comchk.copyblocktodataRD()
+                       MonStat = MonStat And Not &H10
+                       Assert.Equal(CStr(200 + i), DataRD(0))
+                       ' The first upload, before the monitor starts, holds the device's other values.
+                       If device Is Nothing Then
+                           device = CType(DataRD.Clone(), String())
+                           OCK.Sdt.KmkCt = -1
+                           main.tmMain.Start()
+                       End If
+                       Assert.Equal(device.Skip(1), DataRD.Skip(1))
+                   Next
                End Sub)
     End Sub
 

@@ -2149,9 +2149,10 @@ Public Class Comcheck
             Exit Sub
         End If
 
-        ' SendDTComRD holds response_wait True for the length of one exchange. A tick that arrives
-        ' before the reply returns here without sending a second request.
-        If response_wait = True Then                    'Check for waiting for response before sending any new transmission
+        ' SendDTComRD holds response_wait True for the length of one exchange, and MonStat &H10/&H20
+        ' mark a read or write under way (SendDT waits with the window's events running). A tick
+        ' that arrives meanwhile returns here without sending a request between theirs.
+        If response_wait = True OrElse (MonStat And &H30) <> 0 Then                    'Check for waiting for response before sending any new transmission
             Exit Sub
         End If
 

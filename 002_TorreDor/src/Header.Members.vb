@@ -11,7 +11,8 @@ Partial Module Header
     ''' input set to SV selection (DataRD(81)/(82) = 1; one input selects SV1/SV2, two SV1-SV4), or
     ''' the single SV (tabgrb(0), row 0), as ReportMake picks those rows. MV2 needs the
     ''' heating/cooling option (&amp;H100), CT1/CT2 the heater option (&amp;H20), the end step
-    ''' (row 117) a version that has item 141, as DataShow tests it.
+    ''' (row 117) a version that has item 141, as DataShow tests it. RUN/STOP with its state box,
+    ''' which runs a program, stands in program operation where Output OFF stands otherwise.
     ''' </summary>
     Public Sub MoziShow()
         Dim prog As Boolean = (Val(DataRD(101)) = 2)
@@ -28,6 +29,9 @@ Partial Module Header
             DispnItem(4, 5, svSel > 1)
             Disp3Item(118, (Val(DataRD(134)) > 6 AndAlso Val(DataRD(134)) < 1000) OrElse Val(DataRD(134)) > 1003 OrElse DataRD(134) = "")
 
+            .runbut.Visible = prog
+            .runtxb.Visible = prog
+            .outoffbut.Visible = Not prog
             For Each ctl As Control In New Control() {.mv2lbl, .mv2txb, .mv2tani}
                 ctl.Visible = (OPUSENew And &H100) <> 0
             Next
