@@ -53,6 +53,17 @@ Public Class DeviceLinkTests
     End Sub
 
     <Fact>
+    Public Sub ModbusAsciiReadAfterAStrayStartIsAnswered()
+        ' The port scan's own-format probe for address 26 carries a ':' and no line feed.
+        WithDevice(2, "", Sub(comm)
+                              comm.SelectProtocol = 0
+                              Assert.Null(comm.RWcomm(":", " ", " ", "0000", "", 1))
+                              comm.SelectProtocol = 2
+                              Assert.Equal("06C8", comm.GetNData(comm.RWcomm("01", "00", "03", "0000", "", 1, "0001"), 1))
+                          End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ModbusRtuReadsWritesAndRefusesUnknownAddresses()
         WithDevice(3, "", Sub(comm)
                               Assert.NotNull(comm.RWcomm("01", "00", "06", "0002", "0010", 1))

@@ -106,14 +106,17 @@ Module Controller
     End Sub
 
     ' One whole request off the front of what was read: STX..ETX, '%'..CR, ':'..LF, or 8 bytes for
-    ' RTU (every request the program makes). Bytes before a start character are dropped.
+    ' RTU (every request the program makes). A request starts at the last start character before its
+    ' end character (a probe in another protocol may leave a stray one); bytes before it are dropped.
     Private Function NextFrame(got As List(Of Byte)) As Byte()
         Dim length = 8
         If Protocol <> 3 Then
-            Dim start = got.IndexOf(CByte(Choose(Protocol + 1, 2, &H25, &H3A)))
+            Dim mark = CByte(Choose(Protocol + 1, 2, &H25, &H3A))
+            Dim start = got.IndexOf(mark)
             If start < 0 Then got.Clear() : Return Nothing
+            length = got.IndexOf(CByte(Choose(Protocol + 1, 3, 13, 10)), start) + 1
+            If length > 0 Then start = got.LastIndexOf(mark, length - 1) : length -= start
             got.RemoveRange(0, start)
-            length = got.IndexOf(CByte(Choose(Protocol + 1, 3, 13, 10))) + 1
         End If
         If length = 0 OrElse got.Count < length Then Return Nothing
         Dim frame = got.Take(length).ToArray()
