@@ -12,6 +12,7 @@ device=$!
 trap 'kill $device 2>/dev/null; wait' EXIT
 for _ in $(seq 100); do [ -e "$out/COM1.device" ] || [ -n "$(ls "$out"/COM*.device 2>/dev/null)" ] && break; sleep 0.1; done
 sleep 1
+[ $# -eq 0 ] || set -- "$(realpath -m -- "$1")"  # the program runs in its folder: the file's full path
 cd "$out"
 export LD_PRELOAD="$root/stubs/bin/ptyserial.so" MONO_IOMAP=all FONTCONFIG_FILE="$root/stubs/Mono/fonts.conf"
 if [ -n "${DISPLAY:-}" ]; then mono TorreDor.exe "$@"; else xvfb-run -a mono TorreDor.exe "$@"; fi

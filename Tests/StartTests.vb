@@ -79,6 +79,30 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub StartShOpensARelativeFileAndASecondStartLeavesThePortAlone()
+        ' start.sh runs the program in 002_TorreDor/src/bin/Debug/net48; "saved.b2td" is named from dir.
+        Dim dir = ProgramCopy()
+        Dim values = File.ReadAllLines(Path.Combine(dir, "DadrBCS.dat")).Skip(1).Select(Function(r) r.Split(","c)(6)).ToArray()
+        values(0) = "300"
+        File.WriteAllText(Path.Combine(dir, "saved.b2td"), String.Join(vbCrLf, values) & vbCrLf & vbCrLf)
+        Dim start = Function(args As String) Process.Start(New ProcessStartInfo("bash", Stubs & "/../start.sh " & args) With {.WorkingDirectory = dir, .UseShellExecute = False})
+        before = Windows("")
+        Dim first = start("saved.b2td")
+        Try
+            Assert.True(Shown("300"))
+            Dim second = start("")
+            Assert.True(Shown("OK", "Return"))
+            Assert.True(second.WaitForExit(20000))
+            Assert.True(File.Exists(Stubs & "/../002_TorreDor/src/bin/Debug/net48/COM1"))
+        Finally
+            ' TERM to its children, the stand-in's script and the program, lets start.sh clean up.
+            Process.Start("pkill", "-P " & first.Id).WaitForExit()
+            first.WaitForExit()
+            Directory.Delete(dir, True)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AMissingDataFileStopsTheStart()
         For Each name In {"Trace.dat", "DadrBCS.dat"}
             Dim dir = ProgramCopy()

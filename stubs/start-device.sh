@@ -7,7 +7,8 @@
 #   stubs/start-device.sh FOLDER [--port COM1] [--protocol 0] [--address N] [--table FILE] [--commands FILE]
 # The table defaults to FOLDER/DadrBCS.dat, the commands file to FOLDER/device-commands.txt. The
 # stand-in prints "ready ..." once it listens; this script runs until stopped (TERM or INT), then
-# ends socat and the stand-in. Run the program with LD_PRELOAD=<this folder>/bin/ptyserial.so.
+# ends socat and the stand-in. A FOLDER/PORT that exists already (another stand-in serves it) is left
+# alone: the script ends at once. Run the program with LD_PRELOAD=<this folder>/bin/ptyserial.so.
 set -euo pipefail
 here="$(cd "$(dirname "$0")" && pwd)"
 exe="$here/Controller/bin/Debug/net48/Controller.exe"
@@ -21,6 +22,7 @@ fi
 dir="$(cd "$1" && pwd)"; shift
 port=COM1
 if [ "${1:-}" = "--port" ]; then port="$2"; shift 2; fi
+if [ -e "$dir/$port" ]; then echo "$dir/$port is already served" >&2; exit 0; fi
 socat pty,raw,echo=0,link="$dir/$port" pty,raw,echo=0,link="$dir/$port.device" &
 socat_pid=$!
 trap 'kill $socat_pid ${device_pid:-} 2>/dev/null; wait' EXIT
