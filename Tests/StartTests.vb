@@ -45,6 +45,14 @@ Public Class StartTests
         Return False
     End Function
 
+    ' Writes dir/saved.b2td: DataRD(0) to DataRD(140) one a line, as SaveFileDT writes them, the
+    ' table's defaults with 300 for the SV.
+    Private Shared Sub WriteSavedFile(dir As String)
+        Dim values = File.ReadAllLines(Path.Combine(dir, "DadrBCS.dat")).Skip(1).Select(Function(r) r.Split(","c)(6)).ToArray()
+        values(0) = "300"
+        File.WriteAllText(Path.Combine(dir, "saved.b2td"), String.Join(vbCrLf, values) & vbCrLf & vbCrLf)
+    End Sub
+
     <Fact>
     Public Sub WithoutADeviceTheMainWindowShowsTheTableDefaults()
         ' Row n of DadrBCS.dat is item n and field 6 its default; item 1 is the SV. Trace.dat may
@@ -67,11 +75,8 @@ Public Class StartTests
 
     <Fact>
     Public Sub AFileNamedOnTheCommandLineStartsOfflineWithItsValues()
-        ' A .b2td holds DataRD(0) to DataRD(140) one a line, as SaveFileDT writes them.
         Dim dir = ProgramCopy()
-        Dim values = File.ReadAllLines(Path.Combine(dir, "DadrBCS.dat")).Skip(1).Select(Function(r) r.Split(","c)(6)).ToArray()
-        values(0) = "300"
-        File.WriteAllText(Path.Combine(dir, "saved.b2td"), String.Join(vbCrLf, values) & vbCrLf & vbCrLf)
+        WriteSavedFile(dir)
         Run(dir, "saved.b2td", Sub(p)
                                    Assert.True(Shown("300"))
                                    Assert.False(Visible("OK"))
@@ -82,9 +87,7 @@ Public Class StartTests
     Public Sub StartShOpensARelativeFileAndASecondStartLeavesThePortAlone()
         ' start.sh runs the program in 002_TorreDor/src/bin/Debug/net48; "saved.b2td" is named from dir.
         Dim dir = ProgramCopy()
-        Dim values = File.ReadAllLines(Path.Combine(dir, "DadrBCS.dat")).Skip(1).Select(Function(r) r.Split(","c)(6)).ToArray()
-        values(0) = "300"
-        File.WriteAllText(Path.Combine(dir, "saved.b2td"), String.Join(vbCrLf, values) & vbCrLf & vbCrLf)
+        WriteSavedFile(dir)
         Dim start = Function(args As String) Process.Start(New ProcessStartInfo("bash", Stubs & "/../start.sh " & args) With {.WorkingDirectory = dir, .UseShellExecute = False})
         before = Windows("")
         Dim first = start("saved.b2td")
