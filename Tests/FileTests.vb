@@ -24,7 +24,7 @@ Public Class FileTests
     End Sub
 
     <Fact>
-    Public Sub OfflineEditRefusesAValueOutsideTheRangeAndKeepsAnAcceptedOne()
+    Public Sub OfflineEditRefusesAValueOutsideTheRangeAndKeepsAnAcceptedOneByOkOrEnter()
         ' Item 36 (derivative time) is a plain number from 0 to 1800, opened as a click on its row opens it.
         Dim main As MainDisp = TorreDor.My.MyProject.Forms.MainDisp
         Com_Sbt(36) = 0 : Com_Min(36) = 0 : Com_Max(36) = 1800 : DataRD(35) = "200" : MonStat = 0
@@ -54,5 +54,27 @@ Public Class FileTests
         Assert.NotEqual(0, MonStat And &H1000)
         MakeDataRD(OCK.Sdt.shtKmk, OCK.Sdt.shtData)
         Assert.Equal("300", DataRD(35))
+        ' Enter in the box checks the entry as OK does: a refused value keeps the dialog open.
+        MonStat = 0
+        GetType(MainDisp).GetMethod("BCSButton_Click", BindingFlags.NonPublic Or BindingFlags.Instance) _
+            .Invoke(main, {main.BCSBut(35), EventArgs.Empty})
+        dialog = TorreDor.My.MyProject.Forms.Subdisp_set
+        Dim enter = Sub(text As String)
+                        dialog.txtSetDisp.Select()
+                        dialog.txtSetDisp.Text = text
+                        GetType(Subdisp_set).GetMethod("txtSec_KeyPress", BindingFlags.NonPublic Or BindingFlags.Instance) _
+                            .Invoke(dialog, {dialog.txtSetDisp, New KeyPressEventArgs(ControlChars.Cr)})
+                    End Sub
+        t.Start()
+        enter("2000")
+        Assert.Equal(2, refused)
+        Assert.True(dialog.Visible)
+        Assert.Equal(0, MonStat And &H1000)
+        enter("400")
+        t.Stop()
+        Assert.Equal(2, refused)
+        Assert.NotEqual(0, MonStat And &H1000)
+        MakeDataRD(OCK.Sdt.shtKmk, OCK.Sdt.shtData)
+        Assert.Equal("400", DataRD(35))
     End Sub
 End Class

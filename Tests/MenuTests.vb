@@ -34,6 +34,15 @@ Public Class MenuTests
         Using f As New MainDisp
             f.TypeToolStripMenuItem.PerformClick()
             Dim opset = Open(Of SubDisp_Opset)()
+            ' Each current-unit box draws its words (Mono draws a bordered label's text only if it is
+            ' one line and the border high).
+            For Each frame As Control In opset.SubOp_GrBoxInfo.Controls
+                Dim box = frame.Controls.OfType(Of Label)().Single()
+                Using shot As New Drawing.Bitmap(box.Width, box.Height)
+                    box.DrawToBitmap(shot, New Drawing.Rectangle(0, 0, box.Width, box.Height))
+                    Assert.True(Enumerable.Range(2, box.Width - 4).Any(Function(x) shot.GetPixel(x, box.Height \ 2).R < 128), box.Name)
+                End Using
+            Next
             opset.GrBoxdiinputUnit_RdBtnadd.PerformClick()
             opset.SubOp_BtnChange.PerformClick()
             Assert.Equal(1S, OPUSENew)

@@ -144,6 +144,22 @@ Public Class OnlineTests
     End Sub
 
     <Fact>
+    Public Sub MonitorBlockStaysABlockWhenAClickDuringItsExchangeNamesAnotherItem()
+        Online(Sub(main)
+                   SetRegisters("SET 0100 234")
+                   ' A click handled while RWcomm pumps the events, as Upload's write of item 138 is,
+                   ' changes the shared item name before the reply is taken.
+                   Dim clicks = 0
+                   Dim click As Action = Sub() If response_wait Then OCK.Sdt.strKoumoku = Com_Kmk(138) : clicks += 1
+                   Using during As New Threading.Timer(Sub() If response_wait Then main.BeginInvoke(click), Nothing, 0, 5)
+                       OCK.Sdt.KmkCt = -1
+                       main.tmMain.Start()
+                       Assert.True(Until(Function() clicks > 3 AndAlso main.pvtxb.Text = "234"))
+                   End Using
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ErrorLabelGoesWhenItsTimerEnds()
         Dim main As MainDisp = TorreDor.My.MyProject.Forms.MainDisp
         main.Show()

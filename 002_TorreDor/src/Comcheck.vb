@@ -2267,7 +2267,7 @@ Public Class Comcheck
         response_wait = False
         OCK.GetOK = ComErrMk(OCK.strRecv)
         If OCK.GetOK = Ecst._OK Then
-            If OCK.Sdt.strKoumoku = Com_Kmk(120) Then
+            If iKmkNo = 120 Then
                 For i = 0 To 17
                     DataRD_block_ComRD(i) = Val("&H" + BCSPort.GetNData(, i + 1))            'BCコードからACハレ゛に戻す
                     DataKB_block_ComRD(i) = False
@@ -2315,7 +2315,7 @@ Public Class Comcheck
             MonStat2 = MonStat2 And Not 2
             Exit Sub
         End If
-        If OCK.Sdt.strKoumoku = Com_Kmk(120) Then
+        If iKmkNo = 120 Then
             For i = 0 To 17
                 DataRD_block_ComRD(i) = Nothing
                 DataKB_block_ComRD(i) = True

@@ -149,7 +149,7 @@ Partial Class SubDisp_Opset
         Me.GrBoxp24_TxtP24.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.GrBoxp24_TxtP24.Location = New System.Drawing.Point(10, 23)
         Me.GrBoxp24_TxtP24.Name = "GrBoxp24_TxtP24"
-        Me.GrBoxp24_TxtP24.Size = New System.Drawing.Size(265, 18)
+        Me.GrBoxp24_TxtP24.Size = New System.Drawing.Size(265, 20)
         Me.GrBoxp24_TxtP24.TabIndex = 4
         '
         'GrBoxInfo_GrBoxgaibu
@@ -171,7 +171,7 @@ Partial Class SubDisp_Opset
         Me.GrBoxgaibu_Txtgaibu.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.GrBoxgaibu_Txtgaibu.Location = New System.Drawing.Point(10, 23)
         Me.GrBoxgaibu_Txtgaibu.Name = "GrBoxgaibu_Txtgaibu"
-        Me.GrBoxgaibu_Txtgaibu.Size = New System.Drawing.Size(265, 18)
+        Me.GrBoxgaibu_Txtgaibu.Size = New System.Drawing.Size(265, 20)
         Me.GrBoxgaibu_Txtgaibu.TabIndex = 4
         '
         'GrBoxInfo_GrBoxdensou
@@ -193,7 +193,7 @@ Partial Class SubDisp_Opset
         Me.GrBoxdensou_Txtdensou.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.GrBoxdensou_Txtdensou.Location = New System.Drawing.Point(10, 23)
         Me.GrBoxdensou_Txtdensou.Name = "GrBoxdensou_Txtdensou"
-        Me.GrBoxdensou_Txtdensou.Size = New System.Drawing.Size(265, 18)
+        Me.GrBoxdensou_Txtdensou.Size = New System.Drawing.Size(265, 20)
         Me.GrBoxdensou_Txtdensou.TabIndex = 4
         '
         'GrBoxInfo_GrBoxheater
@@ -215,7 +215,7 @@ Partial Class SubDisp_Opset
         Me.GrBoxheater_Txtheater.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.GrBoxheater_Txtheater.Location = New System.Drawing.Point(10, 23)
         Me.GrBoxheater_Txtheater.Name = "GrBoxheater_Txtheater"
-        Me.GrBoxheater_Txtheater.Size = New System.Drawing.Size(265, 18)
+        Me.GrBoxheater_Txtheater.Size = New System.Drawing.Size(265, 20)
         Me.GrBoxheater_Txtheater.TabIndex = 4
         '
         'GrBoxInfo_GrBoxDIinput
@@ -237,7 +237,7 @@ Partial Class SubDisp_Opset
         Me.GrBoxdiinput_Txtdiinput.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.GrBoxdiinput_Txtdiinput.Location = New System.Drawing.Point(10, 23)
         Me.GrBoxdiinput_Txtdiinput.Name = "GrBoxdiinput_Txtdiinput"
-        Me.GrBoxdiinput_Txtdiinput.Size = New System.Drawing.Size(265, 18)
+        Me.GrBoxdiinput_Txtdiinput.Size = New System.Drawing.Size(265, 20)
         Me.GrBoxdiinput_Txtdiinput.TabIndex = 4
         '
         'GrBoxInfo_GrBoxOut2
@@ -258,7 +258,7 @@ Partial Class SubDisp_Opset
         Me.GrBoxout2_Txtout2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.GrBoxout2_Txtout2.Location = New System.Drawing.Point(10, 23)
         Me.GrBoxout2_Txtout2.Name = "GrBoxout2_Txtout2"
-        Me.GrBoxout2_Txtout2.Size = New System.Drawing.Size(265, 18)
+        Me.GrBoxout2_Txtout2.Size = New System.Drawing.Size(265, 20)
         Me.GrBoxout2_Txtout2.TabIndex = 4
         '
         'GrBoxInfo_GrBoxSerial
@@ -280,7 +280,7 @@ Partial Class SubDisp_Opset
         Me.GrBoxSerial_TxtSerial.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.GrBoxSerial_TxtSerial.Location = New System.Drawing.Point(10, 23)
         Me.GrBoxSerial_TxtSerial.Name = "GrBoxSerial_TxtSerial"
-        Me.GrBoxSerial_TxtSerial.Size = New System.Drawing.Size(265, 18)
+        Me.GrBoxSerial_TxtSerial.Size = New System.Drawing.Size(265, 20)
         Me.GrBoxSerial_TxtSerial.TabIndex = 4
         '
         'GrBoxInfo_GrBoxHtCool
@@ -302,7 +302,7 @@ Partial Class SubDisp_Opset
         Me.GrBoxHtCool_TxtHtCool.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.GrBoxHtCool_TxtHtCool.Location = New System.Drawing.Point(10, 23)
         Me.GrBoxHtCool_TxtHtCool.Name = "GrBoxHtCool_TxtHtCool"
-        Me.GrBoxHtCool_TxtHtCool.Size = New System.Drawing.Size(265, 18)
+        Me.GrBoxHtCool_TxtHtCool.Size = New System.Drawing.Size(265, 20)
         Me.GrBoxHtCool_TxtHtCool.TabIndex = 4
         '
         'GrBoxInfo_GrBoxAlrm2
@@ -324,7 +324,7 @@ Partial Class SubDisp_Opset
         Me.GrBoxAlrm2_TxtAlrm2.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.GrBoxAlrm2_TxtAlrm2.Location = New System.Drawing.Point(10, 23)
         Me.GrBoxAlrm2_TxtAlrm2.Name = "GrBoxAlrm2_TxtAlrm2"
-        Me.GrBoxAlrm2_TxtAlrm2.Size = New System.Drawing.Size(265, 18)
+        Me.GrBoxAlrm2_TxtAlrm2.Size = New System.Drawing.Size(265, 20)
         Me.GrBoxAlrm2_TxtAlrm2.TabIndex = 4
         '
         'GrBoxInfo_GrBoxOut
@@ -345,7 +345,7 @@ Partial Class SubDisp_Opset
         Me.GrBoxOut_TxtOut.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.GrBoxOut_TxtOut.Location = New System.Drawing.Point(10, 22)
         Me.GrBoxOut_TxtOut.Name = "GrBoxOut_TxtOut"
-        Me.GrBoxOut_TxtOut.Size = New System.Drawing.Size(265, 18)
+        Me.GrBoxOut_TxtOut.Size = New System.Drawing.Size(265, 20)
         Me.GrBoxOut_TxtOut.TabIndex = 4
         '
         'SubOp_GrBoxInfoUnit

@@ -1063,8 +1063,9 @@ ERR:  ' Error return
             Case ControlChars.Cr
 
                 ' Forces Modified so that Validating and Validated do not skip the entry as
-                ' unchanged.
+                ' unchanged, and validates the box first, as a click on OK does.
                 txtArr(intTabNo).Modified = True
+                If Not Me.ValidateChildren() Then Exit Sub
                 cmdOk.PerformClick()
                 Exit Sub
             ' Any other key is discarded.
