@@ -28,9 +28,12 @@ Public Class FileTests
         ' Item 36 (derivative time) is a plain number from 0 to 1800, opened as a click on its row opens it.
         Dim main As MainDisp = TorreDor.My.MyProject.Forms.MainDisp
         Com_Sbt(36) = 0 : Com_Min(36) = 0 : Com_Max(36) = 1800 : DataRD(35) = "200" : MonStat = 0
-        GetType(MainDisp).GetMethod("BCSButton_Click", BindingFlags.NonPublic Or BindingFlags.Instance) _
-            .Invoke(main, {main.BCSBut(35), EventArgs.Empty})
-        Dim dialog As Subdisp_set = TorreDor.My.MyProject.Forms.Subdisp_set
+        Dim open = Function() As Subdisp_set
+                       GetType(MainDisp).GetMethod("BCSButton_Click", BindingFlags.NonPublic Or BindingFlags.Instance) _
+                           .Invoke(main, {main.BCSBut(35), EventArgs.Empty})
+                       Return TorreDor.My.MyProject.Forms.Subdisp_set
+                   End Function
+        Dim dialog = open()
         ' The refusal is a message box; close it as a user would.
         Dim refused As Integer
         Dim t As New Timer With {.Interval = 300}
@@ -56,9 +59,7 @@ Public Class FileTests
         Assert.Equal("300", DataRD(35))
         ' Enter in the box checks the entry as OK does: a refused value keeps the dialog open.
         MonStat = 0
-        GetType(MainDisp).GetMethod("BCSButton_Click", BindingFlags.NonPublic Or BindingFlags.Instance) _
-            .Invoke(main, {main.BCSBut(35), EventArgs.Empty})
-        dialog = TorreDor.My.MyProject.Forms.Subdisp_set
+        dialog = open()
         Dim enter = Sub(text As String)
                         dialog.txtSetDisp.Select()
                         dialog.txtSetDisp.Text = text
