@@ -309,6 +309,9 @@ Partial Public Class Graph
         ' reassigning it first would miss or overrun labels.
         For i As Short = 0 To CInt(ChartFulltime)
             GroupBox1.Controls.Remove(lblX(i))
+            If lblX(i) IsNot Nothing Then
+                lblX(i).Dispose()
+            End If
         Next
 
         If ComboBox1.SelectedIndex = 0 Then
@@ -348,6 +351,9 @@ Partial Public Class Graph
 
         For i As Short = 0 To CInt(ChartFulltime_draw_m)
             GroupBox1.Controls.Remove(lblX_m(i))
+            If lblX_m(i) IsNot Nothing Then
+                lblX_m(i).Dispose()
+            End If
         Next
 
     End Sub
