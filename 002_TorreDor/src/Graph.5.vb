@@ -155,6 +155,7 @@ Partial Public Class Graph
 
                                 End If
                             Next s
+                            myline.Dispose()
 
                         End If
                     Next jj
@@ -311,7 +312,7 @@ Partial Public Class Graph
             varfa1.Append(display)
             varfa1.Append(vbCrLf)
             '測定データ　収集周期
-            If String.IsNullOrEmpty(display) Then Exit Sub
+            If String.IsNullOrEmpty(logtime) Then Exit Sub
             varfa1.Append(logtime)
             varfa1.Append(vbCrLf)
 
@@ -583,6 +584,7 @@ Partial Public Class Graph
 
             Me.Refresh()
 
+            Dim tries As Integer = 0
             While True
 
                 ' "%{PRTSC}" sends Alt+PrintScreen, which puts an image of the active window on
@@ -597,8 +599,11 @@ Partial Public Class Graph
 
                 End If
 
-                ' The loop repeats the capture until the clipboard returns an image.
+                ' The loop repeats the capture a limited number of times until the clipboard returns an image.
                 If Not IsNothing(prtGamen) Then Exit While
+                tries += 1
+                If tries >= 10 Then Exit Sub
+                Threading.Thread.Sleep(100)
 
             End While
 
@@ -611,7 +616,7 @@ Partial Public Class Graph
                 ' stays.
                 For Each pkSize In doc.PrinterSettings.PaperSizes ' for each用の設定値を設定(用紙サイズと区分(横/縦)は初期値を設定している。以下、利用するので後で変更しても問題なし)
                     If pkSize.Kind = PaperKind.A4 Then
-                        doc.PrinterSettings.DefaultPageSettings.PaperSize = pkSize
+                        doc.DefaultPageSettings.PaperSize = pkSize
                         Exit For
                     End If
                 Next pkSize
