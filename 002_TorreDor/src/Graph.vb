@@ -115,12 +115,12 @@ Partial Public Class Graph
                                 If option_addtono = True Then
                                     Graph_SH(updateptr) = Graph_SH(4) ''Change
                                     Graph_SL(updateptr) = Graph_SL(4)
-                                    Logging_SH(updateptr) = Graph_SH(4)
-                                    Logging_SL(updateptr) = Graph_SL(4)
+                                    Logging_SH(i) = Graph_SH(4)
+                                    Logging_SL(i) = Graph_SL(4)
                                 Else
                                     If option_CT = False And option_MV2 Then
-                                        Graph_SH(i) = Graph_SH(4)
-                                        Graph_SL(i) = Graph_SL(4)
+                                        Graph_SH(updateptr) = Graph_SH(4)
+                                        Graph_SL(updateptr) = Graph_SL(4)
                                         Logging_SH(i) = Graph_SH(4)
                                         Logging_SL(i) = Graph_SL(4)
                                     Else
