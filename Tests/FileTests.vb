@@ -77,5 +77,13 @@ Public Class FileTests
         Assert.NotEqual(0, MonStat And &H1000)
         MakeDataRD(OCK.Sdt.shtKmk, OCK.Sdt.shtData)
         Assert.Equal("400", DataRD(35))
+        ' A new sensor type (item 72) keeps the step times (items 7, 10 ... 31); with the lock key
+        ' (item 108) the step levels (items 9, 12 ... 30) take the sensor's rated low, -200 for type 0.
+        DataRD(6) = "30" : DataRD(107) = "0"
+        MakeDataRD(72, 0)
+        Assert.Equal("30", DataRD(6))
+        DataRD(107) = "1"
+        MakeDataRD(72, 0)
+        Assert.Equal({"30", "-200"}, {DataRD(6), DataRD(8)})
     End Sub
 End Class

@@ -155,7 +155,7 @@ Partial Module Header
                 DataRD(73) = CStr(InpSens(I * 4))                                               '最小定格
 
                 For J As Short = 1 To 32                                                        '初期化
-                    If J <> 7 Or J <> 10 Or J <> 13 Or J <> 16 Or J <> 19 Or J <> 22 Or J <> 25 Or J <> 28 Or J <> 31 Then
+                    If J <> 7 AndAlso J <> 10 AndAlso J <> 13 AndAlso J <> 16 AndAlso J <> 19 AndAlso J <> 22 AndAlso J <> 25 AndAlso J <> 28 AndAlso J <> 31 Then
                         DataRD(J - 1) = CStr(Com_Skc(J))
                     End If
                 Next
@@ -243,7 +243,7 @@ Partial Module Header
                     DataRD(29) = CStr(OCK.UDS.RatedLow * 10 ^ OCK.UDS.Point)
 
                     For J As Short = 8 To 32
-                        If (J <> 9) Or (J <> 12) Or (J <> 15) Or (J <> 18) Or (J <> 21) Or (J <> 24) Or (J <> 27) Or (J <> 30) Or (J <> 10) Or (J <> 13) Or (J <> 16) Or (J <> 19) Or (J <> 22) Or (J <> 25) Or (J <> 28) Or (J <> 31) Then
+                        If (J <> 9) AndAlso (J <> 12) AndAlso (J <> 15) AndAlso (J <> 18) AndAlso (J <> 21) AndAlso (J <> 24) AndAlso (J <> 27) AndAlso (J <> 30) AndAlso (J <> 10) AndAlso (J <> 13) AndAlso (J <> 16) AndAlso (J <> 19) AndAlso (J <> 22) AndAlso (J <> 25) AndAlso (J <> 28) AndAlso (J <> 31) Then
                             DataRD(J - 1) = CStr(Com_Skc(J))
                         End If
                     Next
@@ -268,7 +268,7 @@ Partial Module Header
                     End Select
 
                     For J As Short = 1 To 32
-                        If J <> 7 Or J <> 10 Or J <> 13 Or J <> 16 Or J <> 19 Or J <> 22 Or J <> 25 Or J <> 28 Or J <> 31 Then
+                        If J <> 7 AndAlso J <> 10 AndAlso J <> 13 AndAlso J <> 16 AndAlso J <> 19 AndAlso J <> 22 AndAlso J <> 25 AndAlso J <> 28 AndAlso J <> 31 Then
                             DataRD(J - 1) = CStr(Com_Skc(J))
                         End If
                     Next
