@@ -81,7 +81,8 @@ Partial Module Header
             End With
 
         Catch x As Exception
-            ' Any failure ends the save without a message.
+            ' Any failure ends the save and shows the error message.
+            MsgBox(x.Message, MsgBoxStyle.Critical, My.Resources.msg000)
             Return
         End Try
         Dialog = Nothing
@@ -100,29 +101,32 @@ Partial Module Header
         ' Nothing is written until Dispose flushes the writer, and the file is made read-only only
         ' after that.
         Dim sr As New System.IO.StreamWriter(Filename, False, System.Text.Encoding.GetEncoding("Shift-JIS"))
-        Dim builder As New System.Text.StringBuilder(AdrNo)
-        Dim buf As String
-        Dim strVersion As String
+        Try
+            Dim builder As New System.Text.StringBuilder(AdrNo)
+            Dim buf As String
+            Dim strVersion As String
 
-        strVersion = My.Application.Info.Version.ToString
-        strVersion = Replace(strVersion, ".", "")
-        DataRD(134) = CStr(CShort(strVersion))
+            strVersion = My.Application.Info.Version.ToString
+            strVersion = Replace(strVersion, ".", "")
+            DataRD(134) = CStr(CShort(strVersion))
 
 
-        For lngIndex As Integer = 1 To AdrNo_all
-            If DataRD(lngIndex - 1) = vbNullString Then
-                ' Empty entries are saved as "0" so each address keeps its own line.
-                DataRD(lngIndex - 1) = 0
-            End If
-            builder.Append(DataRD(lngIndex - 1))
-            builder.Append(vbCrLf)
-        Next
-        buf = builder.ToString()
-        ' Each entry already ends in CrLf, and WriteLine adds one more. ReadFile ignores the extra
-        ' empty entry because it reads only AdrNo_all values.
-        sr.WriteLine(buf)
+            For lngIndex As Integer = 1 To AdrNo_all
+                If DataRD(lngIndex - 1) = vbNullString Then
+                    ' Empty entries are saved as "0" so each address keeps its own line.
+                    DataRD(lngIndex - 1) = 0
+                End If
+                builder.Append(DataRD(lngIndex - 1))
+                builder.Append(vbCrLf)
+            Next
+            buf = builder.ToString()
+            ' Each entry already ends in CrLf, and WriteLine adds one more. ReadFile ignores the extra
+            ' empty entry because it reads only AdrNo_all values.
+            sr.WriteLine(buf)
 
-        sr.Dispose()
+        Finally
+            sr.Dispose()
+        End Try
         ' Saved files are read-only. filesave and ReadFile clear this attribute before they
         ' overwrite or after they read a file.
         System.IO.File.SetAttributes(Filename, System.IO.FileAttributes.ReadOnly)
