@@ -241,7 +241,7 @@ Partial Class MainDisp
         '
         Me.comToolStripMenuItem.ForeColor = System.Drawing.Color.Black
         Me.comToolStripMenuItem.Name = "comToolStripMenuItem"
-        Me.comToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.C), System.Windows.Forms.Keys)
+        Me.comToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.M), System.Windows.Forms.Keys)
         Me.comToolStripMenuItem.ShowShortcutKeys = False
         Me.comToolStripMenuItem.Size = New System.Drawing.Size(252, 22)
         Me.comToolStripMenuItem.Text = "Communication setting(&C)"
@@ -295,7 +295,7 @@ Partial Class MainDisp
         'CommunincationErrorInformationToolStripMenuItem
         '
         Me.CommunincationErrorInformationToolStripMenuItem.Name = "CommunincationErrorInformationToolStripMenuItem"
-        Me.CommunincationErrorInformationToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.E), System.Windows.Forms.Keys)
+        Me.CommunincationErrorInformationToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.N), System.Windows.Forms.Keys)
         Me.CommunincationErrorInformationToolStripMenuItem.ShowShortcutKeys = False
         Me.CommunincationErrorInformationToolStripMenuItem.Size = New System.Drawing.Size(278, 22)
         Me.CommunincationErrorInformationToolStripMenuItem.Text = "Communincation error information(&E)"
