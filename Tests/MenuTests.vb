@@ -65,6 +65,13 @@ Public Class MenuTests
             f.comToolStripMenuItem.PerformClick()
             Assert.Equal(CState.DOPORT, CommState)
         End Using
+        ' OK with the parity box emptied saves Even's code, the one that the port and Load read.
+        Using d As New SubDisp_Com
+            d.Show()
+            d.CmbParity.Text = ""
+            d.BtnOk.PerformClick()
+        End Using
+        Assert.Equal("2", PortPr.Parity)
     End Sub
 
     <Fact>

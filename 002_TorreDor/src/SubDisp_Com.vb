@@ -298,7 +298,7 @@ Public Class SubDisp_Com
 
             If (CmbParity.Text = "") Then
                 CmbParity.Text = "EVEN"
-                Var_declare.PortPr.Parity = CmbParity.Text
+                Var_declare.PortPr.Parity = CStr(2)
             Else
                 'パリティは口内部コードへ変換して記録する
                 tmp = CmbParity.Text
@@ -354,7 +354,7 @@ Public Class SubDisp_Com
                 Case "4000"
                     Var_declare.PortPr.TimeOut = CShort(CmbTimeout.Text)
                 Case Else
-                    CmbTimeout.SelectedIndex = 1
+                    CmbTimeout.SelectedIndex = 7
                     Var_declare.PortPr.TimeOut = 800
             End Select
 
@@ -398,7 +398,7 @@ Public Class SubDisp_Com
             If ((dt >= 0) AndAlso (dt <= 10)) Then
                 Var_declare.PortPr.Retry = Format(CmbRetry.SelectedIndex + 1, "")
             Else
-                CmbRetry.SelectedIndex = 4
+                CmbRetry.SelectedIndex = 2
                 Var_declare.PortPr.Retry = CStr(3)
             End If
 
