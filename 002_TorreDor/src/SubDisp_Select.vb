@@ -372,7 +372,7 @@ Public Class SubDisp_Select
             ' 245, which gives a group height of 280.
             GrBoxName.Height = MyOpt(9).Top + 35
         Else
-            GrBoxName.Height = MyOpt(shtHi).Top + 35
+            GrBoxName.Height = MyOpt(Math.Min(shtHi, 11)).Top + 35
         End If
         '------------------------------------------------------------------------------------------
         'OK / Cancelボタン
