@@ -236,7 +236,9 @@ Public Class uctPTNGuide
                 If fNO > 12 Then fNO = 12
                 If fNO < 9 Then fNO = 9
                 Dim newFont As System.Drawing.Font = New System.Drawing.Font(.FontName, fNO)
+                Dim oldFont As System.Drawing.Font = ctl.Font
                 ctl.Font = newFont
+                If oldFont IsNot Me.Font Then oldFont.Dispose()
             End With
             i += 1
         Next ctl
@@ -247,7 +249,9 @@ Public Class uctPTNGuide
         End With
         ' The new bitmap is blank and no grid is drawn here; it stays empty until ZikuReCal runs.
         bMap = New Bitmap(picBox.Width, picBox.Height)
+        Dim oldImg As Image = picBox.Image
         picBox.Image = CType(bMap.Clone(), Image)
+        If oldImg IsNot Nothing Then oldImg.Dispose()
         bMap.Dispose()
 
         Me.ResumeLayout()
