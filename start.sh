@@ -5,8 +5,8 @@
 # under xvfb-run.
 set -euo pipefail
 root="$(cd "$(dirname "$0")" && pwd)"
-out="$root/002_TorreDor/src/bin/Debug/net48"
-dotnet build -nologo -v q "$root/002_TorreDor/src/TorreDor.vbproj"
+out="$root/TorreDor/src/bin/Debug/net48"
+dotnet build -nologo -v q "$root/TorreDor/src/TorreDor.vbproj"
 "$root/stubs/start-device.sh" "$out" ${DEVICE_ARGS:-} &
 device=$!
 trap 'kill $device 2>/dev/null; wait' EXIT

@@ -85,7 +85,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub StartShOpensARelativeFileAndASecondStartLeavesThePortAlone()
-        ' start.sh runs the program in 002_TorreDor/src/bin/Debug/net48; "saved.b2td" is named from dir.
+        ' start.sh runs the program in TorreDor/src/bin/Debug/net48; "saved.b2td" is named from dir.
         Dim dir = ProgramCopy()
         WriteSavedFile(dir)
         Dim start = Function(args As String) Process.Start(New ProcessStartInfo("bash", Stubs & "/../start.sh " & args) With {.WorkingDirectory = dir, .UseShellExecute = False})
@@ -96,7 +96,7 @@ Public Class StartTests
             Dim second = start("")
             Assert.True(Shown("OK", "Return"))
             Assert.True(second.WaitForExit(20000))
-            Assert.True(File.Exists(Stubs & "/../002_TorreDor/src/bin/Debug/net48/COM1"))
+            Assert.True(File.Exists(Stubs & "/../TorreDor/src/bin/Debug/net48/COM1"))
         Finally
             ' TERM to its children, the stand-in's script and the program, lets start.sh clean up.
             Process.Start("pkill", "-P " & first.Id).WaitForExit()
