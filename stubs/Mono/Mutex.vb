@@ -1,5 +1,5 @@
 ' Stand-in for the framework's named Mutex, which Mono keeps inside one process, so a second copy of
-' the program never saw the first (Header.2.vb Sub Main). Compiled into TorreDor under the same full
+' the program never saw the first (Header.Main.vb Sub Main). Compiled into TorreDor under the same full
 ' name, it takes the framework type's place there. A named mutex is a Unix socket bound to that name
 ' in the abstract namespace, which the system frees when the process ends; like a Windows mutex
 ' without "Global\", it holds per session, here per X display.
