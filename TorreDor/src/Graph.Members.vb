@@ -23,7 +23,7 @@ Partial Public Class Graph
     End Sub
 
     ' Attached at the end of Graph_Load, after the starting size is recorded.
-    Private Sub h(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Graph_ResizeHandler(ByVal sender As Object, ByVal e As System.EventArgs)
         Graph_Resize()
     End Sub
 End Class

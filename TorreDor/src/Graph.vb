@@ -486,7 +486,7 @@ Partial Public Class Graph
         m_graph_FormHgt = Me.Height
         Call sizechange1(Me)
 
-        AddHandler Me.Resize, AddressOf h
+        AddHandler Me.Resize, AddressOf Graph_ResizeHandler
     End Sub
 
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged

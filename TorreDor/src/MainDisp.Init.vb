@@ -131,7 +131,7 @@ Partial Public Class MainDisp
         SaveSizes(Me)
         junban = 0
         '' 処理関連
-        AddHandler Me.Resize, AddressOf i
+        AddHandler Me.Resize, AddressOf MainDisp_Resize
     End Sub
     ''' <summary>
     ''' This builds the single bordered label inside Filegrb that shows file information. It must

@@ -70,7 +70,7 @@ Partial Public Class MainDisp
     End Sub
 
     ''' <summary>
-    ''' Records the startup layout that i scales from: the form's size in Main_Wid/Main_Hei and
+    ''' Records the startup layout that MainDisp_Resize scales from: the form's size in Main_Wid/Main_Hei and
     ''' each control's bounds and font, the form's children in MainFrm, their children in
     ''' MainFrm_HasChi1 and so on down to MainFrm_HasChi5, in Controls order.
     ''' </summary>
@@ -85,7 +85,7 @@ Partial Public Class MainDisp
     ''' from their startup sizes by the form's new size (x_scale, y_scale); fonts follow the
     ''' smaller of the two. A minimized or unchanged size is skipped.
     ''' </summary>
-    Private Sub i(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub MainDisp_Resize(ByVal sender As Object, ByVal e As EventArgs)
         If WindowState = FormWindowState.Minimized OrElse Main_Wid = 0 Then Exit Sub
         If Width = Main_WidSave AndAlso Height = Main_HeiSave Then Exit Sub
         Main_WidSave = Width : Main_HeiSave = Height
