@@ -58,6 +58,8 @@ Public Class DeviceLinkTests
         WithDevice(2, "", Sub(comm)
                               comm.SelectProtocol = 0
                               Assert.Null(comm.RWcomm(":", " ", " ", "0000", "", 1))
+                              ' No reply is kept, and the last reply's data is then empty.
+                              Assert.Equal("", comm.GetNData())
                               comm.SelectProtocol = 2
                               Assert.Equal("06C8", comm.GetNData(comm.RWcomm("01", "00", "03", "0000", "", 1, "0001"), 1))
                           End Sub)

@@ -48,6 +48,10 @@ Public Class MeldeBexTests
         Assert.Equal("0034", comm.GetNData(own, 2))
         Assert.Equal("", comm.GetNData(own, 3))
         Assert.Equal(2, comm.isDataNum(own))
+        ' A "c" group carries 8-digit fields.
+        Dim wide = Chr(6) & "0 c0001" & "0000001200000034" & "AB" & Chr(3)
+        Assert.Equal("00000034", comm.GetNData(wide, 2))
+        Assert.Equal(2, comm.isDataNum(wide))
         ' Modbus ASCII: ':' adr func count data... LRC CR LF
         Dim ascii = ":010304" & "00120034" & "B2" & vbCrLf
         comm.SelectProtocol = 2

@@ -93,7 +93,7 @@ Module Header
         ''' <summary>
         ''' When set, the wait loops skip Application.DoEvents and block the calling thread instead.
         ''' </summary>
-        Debugkey = 4                    'デバッグキー
+        Debugkey = 2                    'デバッグキー
         mcommopend = 4                  '通信ポート開通中
         ''' <summary>
         ''' Each NowPCHK bit is set when the matching setter's check fails and cleared when it

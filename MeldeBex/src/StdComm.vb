@@ -1240,7 +1240,7 @@ Theend:
         End If
 
         '文字数
-        RecvByte = StrRecv.Length
+        RecvByte = Len(StrRecv)
         StrRet = ""
         '受信データ
 
@@ -1420,7 +1420,7 @@ Theend:
                     Case " ", """", "`", "a", "b", "$"
                         '001   A~F
                         bytes = 4
-                    Case "!", "#"
+                    Case "!", "#", "c"
                         '0001A~F
                         bytes = 8
                     Case Else
