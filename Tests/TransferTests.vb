@@ -134,6 +134,11 @@ Public Class TransferTests
                        Finally
                            list.Close()
                        End Try
+                       ' A refusal whose code is outside the protocol's list is no success either.
+                       For Each reply In {(0, Chr(21) & " 7" & "00" & Chr(3)), (2, ":018304" & "78" & vbCrLf), (3, Chr(1) & Chr(&H83) & Chr(4) & "ab")}
+                           BCSPort.SelectProtocol = reply.Item1
+                           Assert.Equal(99, Comchk.ComErrMk(reply.Item2))
+                       Next
                    End Sub)
     End Sub
 End Class

@@ -78,9 +78,9 @@ Public Class Comcheck
     '           戻り値   ：プロトコル別のコード
     Friend Function ComErrMk(ByVal RecDT As String) As Integer
         ' Return codes are 0 for an accepted reply, 6 when nothing usable came back, 99 for a
-        ' reply of unknown shape, and otherwise the Ecst value picked from the instrument's error
-        ' code. An empty string yields 6 for protocols 0, 2 and 3, which is what SendDT returns
-        ' after any failure.
+        ' reply of unknown shape or an error code outside the list, and otherwise the Ecst value
+        ' picked from the instrument's error code. An empty string yields 6 for protocols 0, 2 and
+        ' 3, which is what SendDT returns after any failure.
         Dim fmcstr As String                'モドバス誤りコード
         Dim fmcadd As UShort            '誤り項目番号
         Dim fmci As Integer             'Loopカウンタ
@@ -103,9 +103,9 @@ Public Class Comcheck
                         Return 0
                     Case Chr(21)                                'NAK
                         fmcstr = RecDT.Substring(2, 1)          '誤りデータ（エラーコード）
-                        ' Digit 1 selects Ecst._NonCmd and digit 5 selects Ecst._KeyStat. The
-                        ' character must be a digit or the conversion to Short throws.
-                        Return Choose(CType(fmcstr, Short), Ecst._NonCmd, Ecst._NonItem, Ecst._OutRange, Ecst._ATStat, Ecst._KeyStat) 'NAKの時
+                        ' Digit 1 selects Ecst._NonCmd, digit 5 Ecst._KeyStat and any other
+                        ' Ecst._NG. The character must be a digit or the conversion to Short throws.
+                        Return If(Choose(CType(fmcstr, Short), Ecst._NonCmd, Ecst._NonItem, Ecst._OutRange, Ecst._ATStat, Ecst._KeyStat), Ecst._NG) 'NAKの時
                     Case Else
                         Return 99
                 End Select
@@ -126,9 +126,9 @@ Public Class Comcheck
                         fmcstr = RecDT.Substring(5, 2)          '誤りデータ（エラーコード）
                         ' The error code's position in FMCMODEB gives its rank. "01" at 0 gives
                         ' (0+2)/2 = 1, "03" at 4 gives 3, "11" at 6 gives 4 and "12" at 8 gives 5;
-                        ' that rank indexes the Choose list.
+                        ' that rank indexes the Choose list. A code not in the list gives Ecst._NG.
                         fmcadd = CType((FMCMODEB.IndexOf(fmcstr) + 2) / 2, UShort)  '誤りコード項目（誤り項目　位置）
-                        Return Choose(fmcadd, Ecst._NonCmd, Ecst._NonItem, Ecst._OutRange, Ecst._ATStat, Ecst._KeyStat)
+                        Return If(Choose(fmcadd, Ecst._NonCmd, Ecst._NonItem, Ecst._OutRange, Ecst._ATStat, Ecst._KeyStat), Ecst._NG)
                     Case Else
                         Return 99
                 End Select
@@ -159,7 +159,7 @@ Public Class Comcheck
                     Case "83", "86", "90"
                         fmcstr = fmcstr.Substring(4, 2)         '誤りデータ（エラーコード）
                         fmcadd = CType((FMCMODEB.IndexOf(fmcstr) + 2) / 2, UShort)  '誤りコード項目（誤り項目　位置）
-                        Return Choose(fmcadd, Ecst._NonCmd, Ecst._NonItem, Ecst._OutRange, Ecst._ATStat, Ecst._KeyStat)
+                        Return If(Choose(fmcadd, Ecst._NonCmd, Ecst._NonItem, Ecst._OutRange, Ecst._ATStat, Ecst._KeyStat), Ecst._NG)
                     Case Else
                         Return 99
                 End Select
