@@ -1,5 +1,7 @@
 Imports System.IO
+Imports System.Reflection
 Imports System.Text
+Imports System.Windows.Forms
 Imports TorreDor
 
 ' Runs the chart window's logging, day-file reading and settings file through Graph's own
@@ -96,5 +98,31 @@ Public Class ChartTests
         End Using
         timemode = False : graphopen_first = False
         Assert.Equal("1", nichikan)
+    End Sub
+
+    <Fact>
+    Public Sub RangeMaxEntryCountsInTheRowsDecimalPlaces()
+        ' MV1 (row 2) has one decimal place: 10 entered for its range max 100.0 gives 10.0.
+        Graph_number = 5 : Logging_tani_strs = New String(5) {} : ChartToubun = "4"
+        For i = 0 To 5
+            Logging_SL(i) = "0" : Logging_SH(i) = "100"
+        Next
+        If Not File.Exists(Path.Combine(ProgramFolder, "Trace.dat")) Then File.WriteAllText(Path.Combine(ProgramFolder, "Trace.dat"), "")
+        Dim g = TorreDor.My.MyProject.Forms.Graph
+        g.Show()
+        Try
+            Graph_range_max(2) = "100"
+            g.DataGridView1(4, 2).Value = "100.0"
+            g.DataGridView1.CurrentCell = g.DataGridView1(4, 2)
+            GetType(Graph).GetMethod("DataGridView1_CellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance) _
+                .Invoke(g, {g.DataGridView1, New DataGridViewCellEventArgs(4, 2)})
+            Dim dialog = TorreDor.My.MyProject.Forms.Subdisp_set
+            dialog.txtSetDisp.Text = "10" : dialog.txtSetDisp.Modified = True
+            dialog.cmdOk.Select()
+            dialog.cmdOk.PerformClick()
+            Assert.Equal("10.0", g.DataGridView1(4, 2).Value)
+        Finally
+            g.Close()
+        End Try
     End Sub
 End Class

@@ -100,7 +100,7 @@ Partial Public Class Graph
                     Else
                         Subdisp_set.cmdTen.Enabled = False
                     End If
-                    Subdisp_set.txtValue.Text = Graph_set_data
+                    Subdisp_set.txtValue.Text = Graph_set_data * (10 ^ Graph_set_syousuuten)
                     Subdisp_set.txtSetDisp.Text = Graph_set_data
 
                     Subdisp_set.cmdSign.Enabled = IIf(CDbl(Graph_set_SL) >= 0, False, True)
@@ -352,9 +352,10 @@ Partial Public Class Graph
                 ' それ以外の場合 現在選択している 日付-１を書く
                 Dim nowdate As TimeSpan = Now.Date - DateTimePicker2.Value.Date
                 ' Days from DateTimePicker2's date to today, e.g. a start two days back gives 2;
-                ' that day's row count restarts.
+                ' that day's row count restarts. A start after today gives a negative count and
+                ' restarts none.
                 now_nichikan = Convert.ToString(nowdate.Days)
-                iLine(now_nichikan) = 0
+                If now_nichikan >= 0 Then iLine(now_nichikan) = 0
             End If
 
         End If
