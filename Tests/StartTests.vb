@@ -56,21 +56,23 @@ Public Class StartTests
     <Fact>
     Public Sub WithoutADeviceTheMainWindowShowsTheTableDefaults()
         ' Row n of DadrBCS.dat is item n and field 6 its default; item 1 is the SV. Trace.dat may
-        ' hold its values on one line, comma-separated, with the last one left empty.
-        Dim dir = ProgramCopy()
-        Dim table = Path.Combine(dir, "DadrBCS.dat")
-        Dim rows = File.ReadAllLines(table)
-        Dim sv = rows(1).Split(","c)
-        sv(6) = "123"
-        rows(1) = String.Join(",", sv)
-        File.WriteAllLines(table, rows)
-        Dim trace = Path.Combine(dir, "Trace.dat")
-        File.WriteAllText(trace, String.Join(",", File.ReadAllLines(trace).Take(23)) & ",")
-        Run(dir, "", Sub(p)
-                         ' No COMn port in the folder: the cable is reported missing and the defaults load.
-                         Assert.True(Shown("OK", "Return"))
-                         Assert.True(Shown("123"))
-                     End Sub)
+        ' hold its values on one line, comma-separated, with the optional last one empty or absent.
+        For Each ending In {",", ""}
+            Dim dir = ProgramCopy()
+            Dim table = Path.Combine(dir, "DadrBCS.dat")
+            Dim rows = File.ReadAllLines(table)
+            Dim sv = rows(1).Split(","c)
+            sv(6) = "123"
+            rows(1) = String.Join(",", sv)
+            File.WriteAllLines(table, rows)
+            Dim trace = Path.Combine(dir, "Trace.dat")
+            File.WriteAllText(trace, String.Join(",", File.ReadAllLines(trace).Take(23)) & ending)
+            Run(dir, "", Sub(p)
+                             ' No COMn port in the folder: the cable is reported missing and the defaults load.
+                             Assert.True(Shown("OK", "Return"))
+                             Assert.True(Shown("123"))
+                         End Sub)
+        Next
     End Sub
 
     <Fact>

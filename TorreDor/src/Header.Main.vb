@@ -118,8 +118,9 @@ Partial Module Header
                 Logging_SH(i) = strBff(i + 17)
             Next
             ' VB treats an empty string as equal to Nothing, so an empty field 23 gives 0. Such a
-            ' field is left, for example, by a final CR LF after 23 values.
-            If strBff(23) <> Nothing Then
+            ' field is left, for example, by a final CR LF after 23 values. A missing field 23 gives
+            ' 0 too.
+            If strBff.Length > 23 AndAlso strBff(23) <> Nothing Then
                 inputtype_graph_old = strBff(23)
             Else
                 inputtype_graph_old = 0
