@@ -54,6 +54,15 @@ Public Class MenuTests
             f.TypeToolStripMenuItem.PerformClick()
             Open(Of SubDisp_Opset)().SubOp_BtnChange.PerformClick()
             Assert.Equal(1S, OPUSENew)
+            ' EV2 and heating/cooling on a type whose low bits are 3: a click shows heating/cooling
+            ' not added (DataRD(84) is not 19), and Change drops it too.
+            OPUSE = &H102 : OPUSENew = &H102 : SETTYPE = 3 : SETTYPENew = 3
+            f.TypeToolStripMenuItem.PerformClick()
+            Dim again = Open(Of SubDisp_Opset)()
+            again.GrBoxdiinputUnit_RdBtnnot.PerformClick()
+            Assert.True(again.GrBoxHtCoolUnit_RdBtnNot.Checked)
+            again.SubOp_BtnChange.PerformClick()
+            Assert.Equal(0, OPUSENew And &H100)
         End Using
         yes.Stop()
     End Sub

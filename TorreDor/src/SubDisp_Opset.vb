@@ -778,6 +778,7 @@ Public Class SubDisp_Opset
                 If ((SETTYPE And &H1) <> 0) And ((SETTYPE And &H2) <> 0) And ((SETTYPE And &H4) = 0) Then
                     GrBoxHtCoolUnit_RdBtnNot.Checked = True
                     GrBoxHtCoolUnit_RdBtnAdd.Checked = False
+                    tOPUSE = tOPUSE And Not &H100
                 End If
             End If
             '2018-0526 end
