@@ -80,15 +80,20 @@ Public Class ChartTests
                      fields.Take(24).ToArray())
     End Sub
 
-    <Fact>
-    Public Sub ReopenedRangeViewCountsTheDaysFromTheDates()
-        ' 14-15 December, the end picker's time a moment before the start's, as both start at
-        ' the time they are created: two days, so the chart keeps the 15th's strip and label.
+    ' What the chart window needs to open: its channels and scales, and Trace.dat beside the program.
+    Private Sub ChartCanOpen()
         Graph_number = 5 : Logging_tani_strs = New String(5) {} : ChartToubun = "4"
         For i = 0 To 5
             Logging_SL(i) = "0" : Logging_SH(i) = "100"
         Next
         If Not File.Exists(Path.Combine(ProgramFolder, "Trace.dat")) Then File.WriteAllText(Path.Combine(ProgramFolder, "Trace.dat"), "")
+    End Sub
+
+    <Fact>
+    Public Sub ReopenedRangeViewCountsTheDaysFromTheDates()
+        ' 14-15 December, the end picker's time a moment before the start's, as both start at
+        ' the time they are created: two days, so the chart keeps the 15th's strip and label.
+        ChartCanOpen()
         timemode = True : graphopen_first = True : graphopened = True
         oldtime2 = New Date(2026, 12, 14, 10, 0, 0, 500)
         oldtime3 = New Date(2026, 12, 15, 10, 0, 0, 0)
@@ -103,11 +108,7 @@ Public Class ChartTests
     <Fact>
     Public Sub RangeMaxEntryCountsInTheRowsDecimalPlaces()
         ' MV1 (row 2) has one decimal place: 10 entered for its range max 100.0 gives 10.0.
-        Graph_number = 5 : Logging_tani_strs = New String(5) {} : ChartToubun = "4"
-        For i = 0 To 5
-            Logging_SL(i) = "0" : Logging_SH(i) = "100"
-        Next
-        If Not File.Exists(Path.Combine(ProgramFolder, "Trace.dat")) Then File.WriteAllText(Path.Combine(ProgramFolder, "Trace.dat"), "")
+        ChartCanOpen()
         Dim g = TorreDor.My.MyProject.Forms.Graph
         g.Show()
         Try
